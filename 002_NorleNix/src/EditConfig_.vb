@@ -16,7 +16,7 @@ Public Class EditConfig_
     Private WithEvents trkValue As New TrackBar With {.AutoSize = False, .TickStyle = TickStyle.None, .Location = New Point(100, 2), .Size = New Size(200, 25)}
     Private WithEvents numValue As New NumericUpDown With {.Location = New Point(340, 4), .Width = 70}
     Private lblRange As New Label With {.AutoSize = True, .Location = New Point(440, 8)}
-    Private lblView As New Label With {.AutoSize = True, .Location = New Point(550, 8)}
+    Private lblView As New Label With {.Width = 110, .Dock = DockStyle.Right, .TextAlign = ContentAlignment.MiddleRight}
 
     Private mValue As Long          '存储值(原始单位)
     Private mScale As Long = 1      '存储值/显示值的比例
@@ -95,6 +95,7 @@ Public Class EditConfig_
             Return trkValue.Minimum
         End Get
         Set(ByVal value As Double)
+            Busy = True     '缩小范围会移动编辑框，不回写
             trkValue.Minimum = CInt(value)
             Sync()
         End Set
@@ -105,6 +106,7 @@ Public Class EditConfig_
             Return trkValue.Maximum
         End Get
         Set(ByVal value As Double)
+            Busy = True
             trkValue.Maximum = CInt(value)
             Sync()
         End Set
@@ -115,6 +117,7 @@ Public Class EditConfig_
             Return numValue.Minimum
         End Get
         Set(ByVal value As Double)
+            Busy = True
             numValue.Minimum = CDec(value)
             Sync()
         End Set
@@ -125,6 +128,7 @@ Public Class EditConfig_
             Return numValue.Maximum
         End Get
         Set(ByVal value As Double)
+            Busy = True
             numValue.Maximum = CDec(value)
             Sync()
         End Set
