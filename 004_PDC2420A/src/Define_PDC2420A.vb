@@ -39,11 +39,6 @@ Module Define_PDC2420A
     End Structure
     Public IFWriteContrPassword As Boolean
     Public ContrPassword As UShort
-    ''' <summary>
-    ''' Declared without bounds, so this stays Nothing until an array is assigned.
-    ''' </summary>
-    Public InData() As UShort
-    Public Tmr_Rxd_Flag As Boolean
 
     ''' <summary>
     ''' Bounds 0..16 give 17 words, one per Monitor entry (Monitor.总数 = 17).

@@ -16,7 +16,7 @@ Public Class PDC2420A
 
         TV.Nodes.Clear()
         Select Case Language
-            Case _Language.中文简体
+            Case _Language.简体中文
                 TV.Nodes.Add("Config", "模块配置")
                 With TV.Nodes("Config").Nodes
                     .Add("Module", "模块设置")
@@ -24,7 +24,7 @@ Public Class PDC2420A
                 End With
 
                 TV.Nodes.Add("Monitor", "模块监控")
-            Case _Language.中文繁体
+            Case _Language.繁体中文
                 TV.Nodes.Add("Config", "模塊配置")
                 With TV.Nodes("Config").Nodes
                     .Add("Module", "模塊設置")

@@ -138,6 +138,10 @@ Module ParaSet_PDC2420A
     Public info_Text_TW() As String = {"通訊失敗!", "讀取數據失敗!", "寫入數據失敗!", "提示", "警告", "錯誤", "讀取配置完成!", "模塊配置寫入完成!", "誤差太大,不能寫入!", "缺少字庫文件,請與廠家聯繫!", "密碼錯誤或無權操作!", "開停機事件", "停機報警", "此次操作將會使用廣播地址0,你確信這樣做嗎?"}
     Public info_Text_E() As String = {"Communication fail!", "Read data fail!", "Download data fail!", "Info", "Warn", "Error", "Reads completely!", "Writes completely!", "The data is out of range!", "The word stock document does not exist,please contact the manufacturer!", "Incorrect password or you do not have permission to operate!", "Start/Stop Event", "Shutdown Alarm", "This operation will use broadcast address0. Are you sure to do like this?"}
 
+    Public Function Info(ByVal Index As info_Text) As String
+        Return GetLanString(Index, info_Text_C, info_Text_TW, info_Text_E)
+    End Function
+
 
     ''' <summary>
     ''' The three lists each hold 11 entries and stay index-aligned. The repeated texts at positions

@@ -41,7 +41,7 @@ Module WorkMain_PDC2420A
                 ComCmd.WritePicture = False
 
                 '报警标志状态初始化
-                AlarmType = _AlarmType.正常
+                AlarmType = _AlarmType.无报警
 
                 '读取/写入条状标志关闭
                 ProgressBar.Visible = False
