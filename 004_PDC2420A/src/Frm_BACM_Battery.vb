@@ -40,29 +40,31 @@ Public Class Frm_BACM_Battery
     Private 控件(行表.GetUpperBound(0)) As Control
     Private 标签(行表.GetUpperBound(0)) As Label
 
+    ''' <summary>
+    ''' 每行高 30，自上而下排列
+    ''' </summary>
     Public Sub New()
-        Dim 表 As New TableLayoutPanel With {.ColumnCount = 2, .AutoSize = True, .Location = New Point(20, 10)}
         For i As Integer = 0 To 行表.GetUpperBound(0)
-            Dim 倍数 As Integer = 行表(i, 1)
+            Dim 倍数 As Integer = 行表(i, 1), 位置 As New Point(20, 10 + 30 * i)
             Select Case 倍数
                 Case 0
                     控件(i) = New CheckBox With {.AutoSize = True}
                 Case -1
-                    标签(i) = New Label With {.AutoSize = True, .Anchor = AnchorStyles.Left}
-                    表.Controls.Add(标签(i))
+                    标签(i) = New Label With {.AutoSize = True, .Location = 位置 + New Size(0, 8)}
+                    Me.Controls.Add(标签(i))
                     控件(i) = New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .Width = 160}
+                    位置 += New Size(100, 4)
                 Case Else
                     Dim 小数 As Integer = Len(CStr(倍数)) - 1
                     Dim 最小 As Double = 行表(i, 2), 最大 As Double = 行表(i, 3)
                     控件(i) = New NorleNix.EditConfig_ With {.CNTScale = 倍数, .CNumPoint = 小数, .CNumIncrement = 1 / 倍数,
                         .CNumMin = 最小, .CNumMax = 最大, .CTrackMin = 最小 * 倍数, .CTrackMax = 最大 * 倍数, .CUnit = 行表(i, 4),
                         .CRange = "(" & 最小.ToString("F" & 小数) & "-" & 最大.ToString("F" & 小数) & ")" & 行表(i, 4),
-                        .CViewStyle = NorleNix.EditConfig_.CVType.CValue, .Size = New Size(601, 29), .Margin = New Padding(0)}
+                        .CViewStyle = NorleNix.EditConfig_.CVType.CValue}
             End Select
-            表.Controls.Add(控件(i))
-            If 倍数 <> -1 Then 表.SetColumnSpan(控件(i), 2)
+            控件(i).Location = 位置
+            Me.Controls.Add(控件(i))
         Next
-        Me.Controls.Add(表)
     End Sub
 
     Private Sub Frm_BACM_Battery_EnabledChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.EnabledChanged
