@@ -24,7 +24,8 @@ Public Class LinkTests
         Using d As New Device("2032 10")
             Connect(d)
             Assert.True(Common.ReadWriteData(0, 6, 2032, 7, 0))
-            Assert.Equal(7, CInt(d.Register(2032)))
+            Assert.True(Common.ReadWriteData(1, 3, 2032, 1, 0))
+            Assert.Equal(7, CInt(Common.InData(0)))
         End Using
     End Sub
 
