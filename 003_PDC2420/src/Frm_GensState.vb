@@ -157,7 +157,7 @@ Public Class Frm_GensState
     Private Sub SetTip(ByRef pic As System.Windows.Forms.PictureBox, ByVal str_C As String, ByVal str_TW As String, ByVal str_E As String)
         If Common.Language = Common._Language.简体中文 Then
             ToolTip1.SetToolTip(pic, str_C)
-        ElseIf Common.Language = Common._Language.繁體中文 Then
+        ElseIf Common.Language = Common._Language.繁体中文 Then
             ToolTip1.SetToolTip(pic, str_TW)
         Else
             ToolTip1.SetToolTip(pic, str_E)
@@ -211,7 +211,7 @@ Public Class Frm_GensState
             Label10_1.Text = "硬件版本："
 
             Label11_1.Text = "硬件发布日期："
-        ElseIf Common.Language = Common._Language.繁體中文 Then        'Traditional Chinese
+        ElseIf Common.Language = Common._Language.繁体中文 Then        'Traditional Chinese
             GroupBox1.Text = "電源資訊"
 
             LblC_11.Text = "輸出電壓"

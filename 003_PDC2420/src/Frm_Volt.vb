@@ -133,7 +133,7 @@ Public Class Frm_Volt
     End Sub
 
     Private Sub Linguister()
-        If NorleNix.Common.Language = NorleNix.Common._Language.zh_CN Then
+        If NorleNix.Common.Language = NorleNix.Common._Language.简体中文 Then
             Me.CheckBox1.Text = "过压保护"
             Me.CheckBox2.Text = "欠压保护"
             Me.CheckBox3.Text = "过流保护"
@@ -153,7 +153,7 @@ Public Class Frm_Volt
 
             Me.GroupBox0.Text = "设置"
 
-        ElseIf NorleNix.Common.Language = NorleNix.Common._Language.zh_TW Then
+        ElseIf NorleNix.Common.Language = NorleNix.Common._Language.繁体中文 Then
             Me.CheckBox1.Text = "過壓保護"
             Me.CheckBox2.Text = "欠壓保護"
             Me.CheckBox3.Text = "過流保護"

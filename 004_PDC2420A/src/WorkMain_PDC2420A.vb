@@ -65,13 +65,13 @@ Module WorkMain_PDC2420A
 
                 ' Any failed read sets WorkNum to 0, so the next pass re-runs initialisation and
                 ' clears all pending commands.
-                If (ReadWriteData(ModAddr, 3, MonitorAddr, 17, 0) = False) Then
+                If (ReadWriteData(ModAddr, 3, MonitorAddr, RealTimeData.Length, 0) = False) Then
                     WorkNum = 0
                     Exit Sub
                 End If
 
                 Dim i As Integer
-                For i = 0 To 16
+                For i = 0 To RealTimeData.Length - 1
                     RealTimeData(i) = InData(i)
                 Next
 
@@ -81,12 +81,12 @@ Module WorkMain_PDC2420A
                 End If
 
                 If (ComCmd.ReadJZData) Then
-                    If (ReadWriteData(ModAddr, 3, CompanyJZAddr, 6, 0) = False) Then
+                    If (ReadWriteData(ModAddr, 3, CompanyJZAddr, JZSJData.Length, 0) = False) Then
                         WorkNum = 0
                         Exit Sub
                     End If
 
-                    For i = 0 To 5
+                    For i = 0 To JZSJData.Length - 1
                         JZSJData(i) = InData(i)
                     Next
                 End If
