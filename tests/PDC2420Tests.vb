@@ -2,7 +2,7 @@
 <Collection("serial")>
 Public Class PDC2420Tests
     Private Shared Function Cfg(i As Integer) As PDC2420.Config
-        Return PDC2420.Define_PDC2420.BigConfig_All.ConfigList(i)
+        Return PDC2420.BigConfig_All.ConfigList(i)
     End Function
 
     ' What FrmMain_Load and the serial menu set before a controller runs.
@@ -12,6 +12,8 @@ Public Class PDC2420Tests
         NorleNix.Common.TopLable = New Label
         NorleNix.Common.Frm_MDI = New Form With {.IsMdiContainer = True}
         NorleNix.Common.fr = New Form
+        NorleNix.Common.ComCmd = New NorleNix.Common.Cmd
+        PDC2420.WorkNum = 0
         If d IsNot Nothing Then
             NorleNix.Common.PortName = d.Port
             NorleNix.Common.USB_Com = False
@@ -70,17 +72,16 @@ Public Class PDC2420Tests
         For i As Integer = 0 To 21 : seed &= vbLf & (1000 + i) & " " & (100 + i) : Next
         Using d As New Device(seed)
             Dim c = NewController(d)
-            Cycle(c, Function() PDC2420.Define_PDC2420.RealTimeData(21) = 121)
-            Assert.Equal(22, PDC2420.Define_PDC2420.RealTimeData.Length)
-            For i As Integer = 0 To 21 : Assert.Equal(100 + i, CInt(PDC2420.Define_PDC2420.RealTimeData(i))) : Next
-            Assert.Equal(1041, CInt(PDC2420.Define_PDC2420.BigConfig_ModelInfo.ConfigList(0).ModValue))
+            Cycle(c, Function() PDC2420.RealTimeData(21) = 121)
+            Assert.Equal(22, PDC2420.RealTimeData.Length)
+            For i As Integer = 0 To 21 : Assert.Equal(100 + i, CInt(PDC2420.RealTimeData(i))) : Next
+            Assert.Equal(1041, CInt(PDC2420.BigConfig_ModelInfo.ConfigList(0).ModValue))
         End Using
     End Sub
 
     <Fact> Public Sub ConfigReadAndWriteGoThroughTheCycle()
         Using d As New Device("4000 1041" & vbLf & "2032 5" & vbLf & "2062 90" & vbLf & "2070 40")
             Dim c = NewController(d)
-            NorleNix.Common.ComCmd.ReadMonitorData = True
             NorleNix.Common.ComCmd.RConfig = True
             Dim shown = Cycle(c, Function() Not NorleNix.Common.ComCmd.RConfig)
             Assert.Single(shown)                                  ' 读取配置完成
@@ -90,8 +91,10 @@ Public Class PDC2420Tests
             NorleNix.Common.ComCmd.WConfig = True
             shown = Cycle(c, Function() Not NorleNix.Common.ComCmd.WConfig)
             Assert.Single(shown)                                  ' 模块配置写入完成
-            Assert.Equal(130, CInt(d.Register(2059))) : Assert.Equal(600, CInt(d.Register(2070)))
-            Assert.Equal(90, CInt(d.Register(2062)))
+            ' The writes are broadcasts; a read through the link comes after the stand-in took them.
+            Assert.True(NorleNix.Common.ReadWriteData(1, 3, 2059, 12, 0))
+            Assert.Equal(130, CInt(NorleNix.Common.InData(0))) : Assert.Equal(90, CInt(NorleNix.Common.InData(3)))
+            Assert.Equal(600, CInt(NorleNix.Common.InData(11)))
         End Using
     End Sub
 
@@ -111,9 +114,9 @@ Public Class PDC2420Tests
         For i As Integer = 0 To 13 : Assert.Equal(v(i), Cfg(57 + i).IndataValue) : Next
 
         Cfg(62).IndataValue = 150 : Cfg(61).IndataValue = 1 : Cfg(64).IndataValue = 0
-        PDC2420.Define_PDC2420.ReadValueFlag = True
+        PDC2420.ReadValueFlag = True
         page.Enabled = False : page.Enabled = True          ' read
-        PDC2420.Define_PDC2420.ReadValueFlag = False
+        PDC2420.ReadValueFlag = False
         page.Close()                                         ' write
         v(5) = 120 : v(4) = 1 : v(7) = 0
         For i As Integer = 0 To 13 : Assert.Equal(v(i), Cfg(57 + i).IndataValue) : Next
