@@ -27,7 +27,7 @@ Partial Public Class FrmMain
                 datafile = OpenFileDialog1.FileName
                 ' A result of Nothing selects the plain text format, whose first field is the
                 ' model name. Any other result is a named config and goes to the branches below.
-                Dim ConfigName As String = Common.LoadConfigsName(datafile)
+                Dim ConfigName As String = NorleNix.Common.LoadConfigsName(datafile)
                 If ConfigName Is Nothing Then
                     FileNum = FreeFile()
                     FileOpen(FileNum, datafile, OpenMode.Input)

@@ -57,7 +57,7 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub 英文EnglishToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 英文EnglishToolStripMenuItem.Click
-        Language = _Language.English
+        Language = _Language.英文
         ChangeLanguage()
         ' This overrides the first-child selection made by LoadTree and selects the root node
         ' instead.
@@ -66,7 +66,7 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub 简体中文CHSToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 简体中文CHSToolStripMenuItem.Click
-        Language = _Language.Simple_Chinese
+        Language = _Language.简体中文
         ChangeLanguage()
         TreeView1.SelectedNode = TreeView1.Nodes(0)
         TreeView1.Nodes(0).ExpandAll()
@@ -81,7 +81,7 @@ Partial Public Class FrmMain
         If TreeView1.Nodes.Contains(AdjustNode) Then
             IfAdjust = True
         End If
-        If Language = _Language.Simple_Chinese Then
+        If Language = _Language.简体中文 Then
             FileMenu.Text = "文件(&F)"
             NewToolStripMenuItem.Text = "新建配置(&N)"
             OpenToolStripMenuItem.Text = "打开配置(&O)"
@@ -174,7 +174,7 @@ Partial Public Class FrmMain
         ModName = "BACM2406-S01" Or ModName = "BACM1210" Or ModName = "BACM1210_SXX" Or ModName = "BACM2410" Or _
         ModName = "BACM2410_SXX" Or ModName = "BACM2440" Or ModName = "BACM2420" Or ModName = "BACM2420A" Or _
         ModName = "BACM2420AP" Or ModName = "BACM2420_SXX" Or ModName = "BAC06S" Or ModName = "BAC150CAN" Then
-            If Language = _Language.Simple_Chinese Then
+            If Language = _Language.简体中文 Then
                 ' Node keys are always the Chinese names, in both languages. Other handlers look
                 ' nodes up by key, for example Nodes.Item("模块监控"), so only the display text may
                 ' change with the language.
@@ -223,7 +223,7 @@ Partial Public Class FrmMain
                 If ModName = "BAC06S" Then TreeView1.Nodes.Add("累计电能校准", "Total Energy Adjust")
             End If
             If IfAdjust Then
-                If Language = _Language.Simple_Chinese Then
+                If Language = _Language.简体中文 Then
                     AdjustNode.Text = "数据校准"
                 Else
                     AdjustNode.Text = "Module Adjust"
@@ -257,7 +257,7 @@ Partial Public Class FrmMain
             If TreeView1.Nodes.Contains(AdjustNode) Then
                 AdjustNode.Remove()
             Else
-                If Language = _Language.Simple_Chinese Then
+                If Language = _Language.简体中文 Then
                     AdjustNode.Text = "数据校准"
                 Else
                     AdjustNode.Text = "Module Adjust"
