@@ -1,0 +1,40 @@
+Module Parameter
+
+    ''' <summary>
+    ''' 成员的顺序与 info_Text_C、info_Text_E 相同
+    ''' </summary>
+    Public Enum info_Text
+        文件类型错误
+        提示
+        打开文件时出错
+        退出
+        警告
+        新建
+        请选择正确的控制器型号
+        文件保存成功
+        文件保存失败
+        保存
+        确认将配置写入模块_非专业人员请勿操作
+        通信已连接是否读取配置
+        未连接
+        已连接
+        读取配置完成
+        读取数据失败
+        写入数据失败
+        模块配置写入完成
+        总数
+    End Enum
+
+    Public info_Text_C() As String = {"文件类型错误!", "提示", "打开文件时出错!", "是否要退出?", "警告", "新建配置将覆盖当前配置，是否继续?",
+        "请选择正确的控制器型号!", "文件保存成功!", "文件保存失败!", "保存", "确认将配置写入模块? 非专业人员请勿操作!", "通信已连接，是否读取配置?",
+        "未连接", "已连接", "读取配置完成!", "读取数据失败!", "写入数据失败!", "模块配置写入完成!"}
+    Public info_Text_E() As String = {"Wrong file type!", "Info", "Error opening file!", "Exit?", "Warn", "A new config replaces the current one. Continue?",
+        "Please select the correct controller model!", "File saved!", "File save failed!", "Save", "Write the config into the module? Not for non-professionals!", "Connected. Read the config?",
+        "Disconnected", "Connected", "Reads completely!", "Read data fail!", "Download data fail!", "Writes completely!"}
+
+    ''' <summary>
+    ''' ToolStripComboBox1：第0项写入全部寄存器，第1项只写上次读取后修改过的
+    ''' </summary>
+    Public Partial_C() As String = {"全部写入", "部分写入"}
+    Public Partial_E() As String = {"Write All", "Write Changed"}
+End Module
