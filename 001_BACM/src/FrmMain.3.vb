@@ -49,7 +49,7 @@ Partial Public Class FrmMain
         Call OpenCom()
     End Sub
 
-    Private Sub RefreshToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshToolStripButton.Click
+    Private Sub RefreshToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RefreshToolStripButton.Click, StateToolStripStatusLabel.Click
         ' The link error flag is cleared before the ports are rescanned and reopened.
         NorleNix.Common.Com_Err = False
         ComCheck()
@@ -201,7 +201,7 @@ Partial Public Class FrmMain
 
             TmrWork.Enabled = True
 
-            If Language = _Language.English Then
+            If Language = _Language.英文 Then
                 ' Each role keeps only its own password write flag; the engineer keeps all of
                 ' them. A value other than 4, 2, 1 or 0 leaves the label and the flags unchanged.
                 Select Case OperatePower
@@ -327,7 +327,7 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub BtnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnCancel.Click
-        CancelFlag = 0
+        CancelFlag = True
     End Sub
 
     Private Sub WriteToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WriteToolStripMenuItem.Click, WriteToolStripButton.Click
