@@ -1,0 +1,176 @@
+' The BACM program's own code: its XML config files, model detection, and reading / writing the
+' model's registers through Main_Work against the device stand-in.
+
+<Collection("serial")>
+Public Class BACMTests
+    ''' <summary>Answers the program's message boxes: a timer on the test's thread (it ticks in the
+    ''' box's own message loop) closes every open message box and counts them.</summary>
+    Private Class MsgAnswer
+        Implements IDisposable
+        Public Count As Integer
+        Private WithEvents T As New System.Windows.Forms.Timer With {.Interval = 50}
+        Public Sub New()
+            T.Start()
+        End Sub
+        Private Sub T_Tick(sender As Object, e As EventArgs) Handles T.Tick
+            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                If f.GetType().Name.Contains("MessageBox") Then f.Close() : Count += 1
+            Next
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            T.Dispose()
+        End Sub
+    End Class
+
+    Private Shared Sub Connect(d As Device, model As String)
+        NorleNix.Common.PortName = d.Port
+        NorleNix.Common.USB_Com = False
+        NorleNix.Common.OpenCom()
+        NorleNix.Common.ModAddr = 1
+        NorleNix.Common.ModName = model
+        NorleNix.Common.ProgressBar = New ToolStripProgressBar
+        NorleNix.Common.BtnCancel = New Button
+        NorleNix.Common.ComCmd = New NorleNix.Common.Cmd
+        NorleNix.Common.WorkNum = 0
+        BACM.Common.rwCode = True
+    End Sub
+
+    ' Reads the model's registers as the Read button does: RConfig, then the work timer's steps.
+    Private Shared Sub Read()
+        NorleNix.Common.ComCmd.RConfig = True
+        Using m As New MsgAnswer
+            For i As Integer = 1 To 5
+                If Not NorleNix.Common.ComCmd.RConfig Then Exit For
+                BACM.Main_Work.Main_Cycle()
+            Next
+            Assert.Equal(1, m.Count)   ' 读取配置完成
+        End Using
+    End Sub
+
+    ' Writes as the Write button does after its confirmation: WConfig and WorkNum 3. whileWriting is
+    ' posted to the test thread's queue, so it runs at the write's first Application.DoEvents.
+    Private Shared Function Write(Optional whileWriting As Action = Nothing) As Integer
+        NorleNix.Common.ComCmd.WConfig = True
+        NorleNix.Common.WorkNum = 3
+        Using m As New MsgAnswer, c As New Control
+            c.CreateControl()
+            If whileWriting IsNot Nothing Then c.BeginInvoke(whileWriting)
+            BACM.Main_Work.Main_Cycle()
+            Assert.False(NorleNix.Common.ComCmd.WConfig)
+            Return m.Count
+        End Using
+    End Function
+
+    <Fact> Public Sub XmlConfigRoundTripSwitchesModelAndTree()
+        Dim main As New BACM.FrmMain
+        NorleNix.Common.Frm_MDI = main
+        NorleNix.Common.ModName = "BACM2440"
+        BACM.Define.IndataConfig(0) = 400 : BACM.Define.IndataConfig(92) = 7
+        Dim file As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".hgm")
+        Try
+            Assert.True(BACM.Common.SaveFile(file))
+            NorleNix.Common.ModName = "BACM1206"
+            Array.Clear(BACM.Define.IndataConfig, 0, BACM.Define.IndataConfig.Length)
+            Assert.True(BACM.Common.LoadFile(file))
+        Finally
+            IO.File.Delete(file)
+        End Try
+        Assert.Equal("BACM2440", NorleNix.Common.ModName)
+        Assert.Equal(400, CInt(BACM.Define.IndataConfig(0)))
+        Assert.Equal(7, CInt(BACM.Define.IndataConfig(92)))
+        Assert.True(main.TreeView1.Nodes("模块配置").Nodes.ContainsKey("2440输出口"))
+    End Sub
+
+    <Fact> Public Sub WrongFilesAreRefused()
+        Dim pdc As String = Path.GetTempFileName(), text As String = Path.GetTempFileName()
+        IO.File.WriteAllText(pdc, "<Controller><Info><ConName>PDC2420A</ConName></Info></Controller>")
+        IO.File.WriteAllText(text, """BACM2420"",200,100")
+        NorleNix.Common.ModName = "BACM1206"
+        Try
+            Assert.False(BACM.Common.LoadFile(pdc))
+            Assert.False(BACM.Common.LoadFile(text))
+            Assert.False(BACM.Common.SaveFile(text))   ' not *.hgm: Save falls back to Save As
+        Finally
+            IO.File.Delete(pdc) : IO.File.Delete(text)
+        End Try
+        Assert.Equal("BACM1206", NorleNix.Common.ModName)
+    End Sub
+
+    <Fact> Public Sub ModelIsReadFromTheDevice()
+        Using d As New Device("4000 1202" & vbLf & "4002 105" & vbLf & "4003 2024" & vbLf & "4004 6" & vbLf & "4005 1")
+            Connect(d, "BACM1206")
+            Assert.True(BACM.Common.ReadMoudleInfo())
+            Assert.Equal("BACM2420A", NorleNix.Common.MonitorName)
+            Assert.Equal("105", NorleNix.Common.MonitorVersion)
+            Assert.Equal("2024-6-1", NorleNix.Common.MonitorSofVersionDate)
+        End Using
+    End Sub
+
+    <Fact> Public Sub NothingRunsWhileRwCodeIsFalse()
+        Using d As New Device("4000 1202" & vbLf & "2000 200")
+            Connect(d, "BACM2420")
+            NorleNix.Common.MonitorName = "BACM1206"
+            BACM.Common.rwCode = False
+            NorleNix.Common.ComCmd.RConfig = True
+            BACM.Define.IndataConfig(0) = 0
+            Assert.False(BACM.Common.ReadMoudleInfo())
+            BACM.Main_Work.Main_Cycle() : BACM.Main_Work.Main_Cycle() : BACM.Main_Work.Main_Cycle()
+            Assert.Equal("BACM1206", NorleNix.Common.MonitorName)
+            Assert.Equal(0, CInt(BACM.Define.IndataConfig(0)))
+            Assert.True(NorleNix.Common.ComCmd.RConfig)
+        End Using
+        BACM.Common.rwCode = True
+    End Sub
+
+    ' BACM2420A: registers 2000.. into slots 0..53, the load block from 2054 into slots 84..
+    <Fact> Public Sub ReadFillsTheModelsBlocks()
+        Using d As New Device("2000 200" & vbLf & "2053 53" & vbLf & "2054 1" & vbLf & "2055 1500" & vbLf & "2062 4")
+            Connect(d, "BACM2420A")
+            BACM.Define.IndataConfig(54) = 999
+            Read()
+            Assert.Equal(New UShort() {200, 53, 999, 1, 1500, 4},
+                         {BACM.Define.IndataConfig(0), BACM.Define.IndataConfig(53), BACM.Define.IndataConfig(54),
+                          BACM.Define.IndataConfig(84), BACM.Define.IndataConfig(85), BACM.Define.IndataConfig(92)})
+            Assert.Equal(BACM.Define.IndataConfig, BACM.Define.ModConfig)
+        End Using
+    End Sub
+
+    <Fact> Public Sub PartialWriteSendsOnlyChangedRegisters()
+        Using d As New Device("2000 200" & vbLf & "2001 100")
+            Connect(d, "BACM2420")
+            Read()
+            BACM.Define.IndataConfig(0) = 150
+            NorleNix.Common.ReadWriteData(1, 6, 2001, 99, 0)   ' changed on the device since the read
+            BACM.Define.PartialFlag = True
+            Assert.Equal(1, Write())   ' 模块配置写入完成
+            Assert.Equal(150, CInt(d.Register(2000)))
+            Assert.Equal(99, CInt(d.Register(2001)))
+            BACM.Define.PartialFlag = False
+            Write()
+            Assert.Equal(100, CInt(d.Register(2001)))
+        End Using
+    End Sub
+
+    <Fact> Public Sub CancelStopsTheWrite()
+        Using d As New Device("2000 200")
+            Connect(d, "BACM2420")
+            BACM.Define.PartialFlag = False
+            BACM.Define.IndataConfig(0) = 9 : BACM.Define.IndataConfig(55) = 9
+            ' BtnCancel's handler sets CancelFlag; the write looks at it after each register
+            Assert.Equal(0, Write(Sub() NorleNix.Common.CancelFlag = True))
+            Assert.Equal(9, CInt(d.Register(2000)))   ' the first register, then it stopped
+            Assert.Equal(0, CInt(d.Register(2055)))
+            Assert.False(NorleNix.Common.CancelFlag)
+        End Using
+    End Sub
+
+    <Fact> Public Sub DefaultsFollowTheModel()
+        NorleNix.Common.ModName = "BACM2420AP"
+        BACM.Initvalue.IndataConfig_Init()
+        Assert.Equal("BACM2420AP", BACM.Define._InitValue(0))
+        Assert.Equal(New UShort() {200, 1, 1500, 3}, {BACM.Define.InitConfig(0), BACM.Define.InitConfig(2), BACM.Define.InitConfig(85), BACM.Define.InitConfig(90)})
+        NorleNix.Common.ModName = "BACM1206"
+        BACM.Initvalue.IndataConfig_Init()
+        Assert.Equal(New UShort() {60, 0, 0, 0}, {BACM.Define.InitConfig(0), BACM.Define.InitConfig(2), BACM.Define.InitConfig(85), BACM.Define.InitConfig(90)})
+    End Sub
+End Class
