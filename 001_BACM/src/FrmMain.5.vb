@@ -7,11 +7,18 @@ Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Mono 下最大化的 MDI 子窗体若仍 AutoSize，会在首选大小与最大化之间不停重新布局，窗口不再绘制。
-    ''' 子窗体最大化后 AutoSize 不起作用，所以在它激活时关掉
+    ''' Mono 下最大化的 MDI 子窗体若 AutoSize，会在首选大小与最大化之间不停重新布局（窗口不再绘制），
+    ''' 或缩成首选大小。子窗体最大化时 AutoSize 本不起作用，所以激活时以及之后再设为 True 时都关掉
     ''' </summary>
     Private Sub FrmMain_MdiChildActivate(ByVal sender As Object, ByVal e As EventArgs) Handles Me.MdiChildActivate
-        If ActiveMdiChild IsNot Nothing Then ActiveMdiChild.AutoSize = False
+        If ActiveMdiChild Is Nothing Then Exit Sub
+        ActiveMdiChild.AutoSize = False
+        RemoveHandler ActiveMdiChild.AutoSizeChanged, AddressOf MdiChild_AutoSizeChanged
+        AddHandler ActiveMdiChild.AutoSizeChanged, AddressOf MdiChild_AutoSizeChanged
+    End Sub
+
+    Private Sub MdiChild_AutoSizeChanged(ByVal sender As Object, ByVal e As EventArgs)
+        CType(sender, Form).AutoSize = False
     End Sub
 
     ''' <summary>
