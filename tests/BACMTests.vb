@@ -1,6 +1,5 @@
 ' The BACM program's own code: its XML config files, model detection, and reading / writing the
 ' model's registers through Main_Work against the device stand-in.
-
 <Collection("serial")>
 Public Class BACMTests
     ''' <summary>Answers the program's message boxes: a timer on the test's thread (it ticks in the
