@@ -1,5 +1,3 @@
-Imports NorleNix
-
 <Collection("serial")>
 Public Class LinkTests
     Private Shared Sub Connect(d As Device)

@@ -7,9 +7,6 @@
 ' 6 (write single register); any other function gets exception reply (fn|0x80, code 1). Address 0 is
 ' broadcast: a write is applied, nothing is answered. Frames for other slaves and bad CRCs are ignored.
 ' Every write is printed to stdout as "address value" (flushed before the reply is sent).
-Imports System.Collections.Concurrent
-Imports System.IO
-Imports System.Threading
 
 Module ModbusSlave
     Private ReadOnly Regs(65535) As UShort
