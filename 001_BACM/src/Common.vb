@@ -24,6 +24,9 @@ Module Common
     Public CSModPassword As String
     Public CSOperator As String
     Public CSTechnician As String
+    '模块的技术员、操作员密码使能
+    Public CSTechnicianEnable As Boolean
+    Public CSOperatorEnable As Boolean
 
     Public Enum ReadPWResult
         Succeed
@@ -154,6 +157,8 @@ Module Common
             CSModPassword = 密码(Password_Config.密码1_2)
             CSTechnician = 密码(Password_Config.技术员密码1_2)
             CSOperator = 密码(Password_Config.操作员密码1_2)
+            CSTechnicianEnable = InData(Password_Config.技术员密码使能) <> 0
+            CSOperatorEnable = InData(Password_Config.操作员密码使能) <> 0
             Return ReadPWResult.Succeed
         Catch ex As Exception
             Return ReadPWResult.Error
