@@ -1,7 +1,5 @@
 ' BACM pages and dialogs, driven through the forms' own Load / EnabledChanged / FormClosed and buttons.
-' They share the program's state (ModName, IndataConfig, fr, the port), hence one collection.
-<Collection("serial")>
-Public Class BACMPagesTests
+Partial Public Class BACMTests
     Private Shared Function Row(f As Form, name As String) As NorleNix.EditConfig_
         Return f.Controls.OfType(Of NorleNix.EditConfig_)().Single(Function(c) c.CName = name)
     End Function
@@ -9,19 +7,6 @@ Public Class BACMPagesTests
     ' A list row is the label with the name, then its ComboBox.
     Private Shared Function Combo(f As Form, name As String) As ComboBox
         Return f.Controls(f.Controls.IndexOf(f.Controls.OfType(Of Label)().Single(Function(l) l.Text = name)) + 1)
-    End Function
-
-    ' Closes every form opened after this call (the message boxes) while it runs.
-    Private Shared Function Answer() As System.Windows.Forms.Timer
-        Dim known As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
-        Dim t As New System.Windows.Forms.Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().Except(known).ToList()
-                                   f.Close()
-                               Next
-                           End Sub
-        t.Start()
-        Return t
     End Function
 
     <Fact> Public Sub BatteryPageReadsAndWritesItsSlots()
@@ -51,7 +36,7 @@ Public Class BACMPagesTests
         Using f
             f.Show()
             f.Controls.OfType(Of TextBox)().Single().Text = pw
-            Using Answer()
+            Using New MsgAnswer
                 CType(f.AcceptButton, Button).PerformClick()
             End Using
         End Using
@@ -85,10 +70,7 @@ Public Class BACMPagesTests
 
     <Fact> Public Sub CalibrationEditIsWrittenToTheDevice()
         Using d As New Device("3000 1000" & vbLf & "3006 7" & vbLf & "3010 1010")
-            NorleNix.Common.PortName = d.Port : NorleNix.Common.USB_Com = False : NorleNix.Common.OpenCom()
-            NorleNix.Common.ModAddr = 1 : NorleNix.Common.ModName = "BACM2420"
-            NorleNix.Common.ProgressBar = New ToolStripProgressBar : NorleNix.Common.BtnCancel = New Button
-            BACM.Main_Work.Works()
+            Connect(d, "BACM2420")
             Using f As New BACM.Frm_BACM_Adjust
                 f.Show()
                 BACM.Main_Work.Main_Cycle()     ' start
