@@ -19,6 +19,7 @@ Public Class InPW
 
     Private Sub InPW_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.VisibleChanged
         TextBox1.Clear()
+        ActiveControl = TextBox1
         Text = 文字("操作权限", "Operate Password")
         Label1.Text = 文字("密码:", "Password:")
         BtnOK.Text = 文字("确定", "OK")

@@ -30,6 +30,7 @@ Public Class OperateSet
             密码框(i).Clear()
             密码框(i).Enabled = OperatePower = 4 Or OperatePower = 身份(i)
         Next
+        ActiveControl = 密码框(Array.IndexOf(身份, OperatePower))
         Text = 文字("修改密码", "Change Password")
         标签(0).Text = 文字("工程师密码", "Engineer")
         标签(1).Text = 文字("技术员密码", "Technician")
