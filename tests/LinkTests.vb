@@ -27,6 +27,19 @@ Public Class LinkTests
         End Using
     End Sub
 
+    <Fact> Public Sub ShiftBaudRateReopensAfterTheDeviceWentAway()
+        Using d As New Device("2000 1")
+            Connect(d)
+        End Using
+        Assert.False(Common.ReadWriteData(1, 3, 2000, 1, 0))
+        Using d As New Device("2000 2")
+            Common.PortName = d.Port
+            Common.ShiftBaudRate()
+            Assert.True(Common.ReadWriteData(1, 3, 2000, 1, 0))
+            Assert.Equal(2, CInt(Common.InData(0)))
+        End Using
+    End Sub
+
     <Fact> Public Sub NoAnswerTimesOut()
         Using d As New Device("2000 1")
             Connect(d)

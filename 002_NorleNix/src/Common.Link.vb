@@ -38,7 +38,13 @@ Partial Public Class Common
     ''' </summary>
     Public Shared Sub ShiftBaudRate()
         Dim i As Integer = Array.IndexOf(BaudRates, COM.BaudRate)
-        COM.BaudRate = BaudRates((i + 1) Mod BaudRates.Length)
+        Try
+            '先关闭：断开的设备上改波特率会出错，串口就再也打不开
+            COM.Close()
+            COM.BaudRate = BaudRates((i + 1) Mod BaudRates.Length)
+        Catch ex As Exception
+            debugPrint("ShiftBaudRate: " & ex.Message, True)
+        End Try
         OpenCom()
     End Sub
 
