@@ -2,34 +2,9 @@
 ' model's registers through Main_Work against the device stand-in.
 <Collection("serial")>
 Public Class BACMTests
-    ''' <summary>Answers the program's message boxes: a timer on the test's thread (it ticks in the
-    ''' box's own message loop) closes every open message box and counts them.</summary>
-    Private Class MsgAnswer
-        Implements IDisposable
-        Public Count As Integer
-        Private WithEvents T As New System.Windows.Forms.Timer With {.Interval = 50}
-        Public Sub New()
-            T.Start()
-        End Sub
-        Private Sub T_Tick(sender As Object, e As EventArgs) Handles T.Tick
-            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                If f.GetType().Name.Contains("MessageBox") Then f.Close() : Count += 1
-            Next
-        End Sub
-        Public Sub Dispose() Implements IDisposable.Dispose
-            T.Dispose()
-        End Sub
-    End Class
-
     Private Shared Sub Connect(d As Device, model As String)
-        NorleNix.Common.PortName = d.Port
-        NorleNix.Common.USB_Com = False
-        NorleNix.Common.OpenCom()
-        NorleNix.Common.ModAddr = 1
+        Host.Connect(d)
         NorleNix.Common.ModName = model
-        NorleNix.Common.ProgressBar = New ToolStripProgressBar
-        NorleNix.Common.BtnCancel = New Button
-        NorleNix.Common.ComCmd = New NorleNix.Common.Cmd
         NorleNix.Common.WorkNum = 0
         BACM.Common.rwCode = True
     End Sub
@@ -37,13 +12,7 @@ Public Class BACMTests
     ' Reads the model's registers as the Read button does: RConfig, then the work timer's steps.
     Private Shared Sub Read()
         NorleNix.Common.ComCmd.RConfig = True
-        Using m As New MsgAnswer
-            For i As Integer = 1 To 5
-                If Not NorleNix.Common.ComCmd.RConfig Then Exit For
-                BACM.Main_Work.Main_Cycle()
-            Next
-            Assert.Equal(1, m.Count)   ' 读取配置完成
-        End Using
+        Assert.Equal(1, Cycle(AddressOf BACM.Main_Work.Main_Cycle, Function() Not NorleNix.Common.ComCmd.RConfig, 5))   ' 读取配置完成
     End Sub
 
     ' Writes as the Write button does after its confirmation: WConfig and WorkNum 3. whileWriting is

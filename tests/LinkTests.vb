@@ -1,11 +1,5 @@
 <Collection("serial")>
 Public Class LinkTests
-    Private Shared Sub Connect(d As Device)
-        Common.PortName = d.Port
-        Common.USB_Com = False
-        Common.OpenCom()
-    End Sub
-
     <Fact> Public Sub ReadThenWriteIsSeenByLaterRead()
         Using d As New Device("2000 11" & vbLf & "2001 22")
             Connect(d)

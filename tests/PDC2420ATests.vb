@@ -4,39 +4,11 @@ Public Class PDC2420ATests
     Private Const Model As String = "4000 1042" & vbLf
 
     Private Shared Function NewController(Optional d As Device = Nothing) As PDC2420A.PDC2420A
-        NorleNix.Common.ProgressBar = New ToolStripProgressBar
-        NorleNix.Common.BtnCancel = New Button
-        NorleNix.Common.ComCmd = New NorleNix.Common.Cmd
+        Host.Connect(d)
         NorleNix.Common.fr = New Form
         PDC2420A.WorkNum = 0
-        If d IsNot Nothing Then
-            NorleNix.Common.PortName = d.Port
-            NorleNix.Common.USB_Com = False
-            NorleNix.Common.ModAddr = 1
-            NorleNix.Common.OpenCom()
-        End If
         Return New PDC2420A.PDC2420A("PDC2420A")
     End Function
-
-    ''' <summary>
-    ''' Calls Main_Cycle as FrmMain's timer does until done() holds; a timer closes the message
-    ''' boxes (读取配置完成 ...) that the cycle shows meanwhile.
-    ''' </summary>
-    Private Shared Sub Cycle(c As PDC2420A.PDC2420A, done As Func(Of Boolean))
-        Using closer As New System.Windows.Forms.Timer With {.Interval = 200}
-            AddHandler closer.Tick, Sub()
-                                        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                            f.Close()
-                                        Next
-                                    End Sub
-            closer.Start()
-            For i As Integer = 1 To 40
-                c.Main_Cycle()
-                If done() Then Exit Sub
-            Next
-        End Using
-        Assert.Fail("the cycle did not finish")
-    End Sub
 
     ''' <summary>
     ''' The stand-in's registers from..from+count-1. The writes are broadcasts, which get no reply:
@@ -73,7 +45,7 @@ Public Class PDC2420ATests
     <Fact> Public Sub CycleReadsTheMonitorBlock()
         Using d As New Device(Model & "1001 123" & vbLf & "1002 1365" & vbLf & "1016 1")
             Dim c As PDC2420A.PDC2420A = NewController(d)
-            Cycle(c, Function() PDC2420A.RealTimeData(2) = 1365)
+            Cycle(AddressOf c.Main_Cycle, Function() PDC2420A.RealTimeData(2) = 1365)
             Assert.Equal(New UShort() {0, 123, 1365}, PDC2420A.RealTimeData.Take(3).ToArray())
             Assert.Equal(1, CInt(PDC2420A.RealTimeData(PDC2420A.Monitor.输出过压警告)))
             Assert.Equal(1042, CInt(PDC2420A.BigConfig_ModelInfo.ConfigList(0).ModValue))
@@ -88,7 +60,7 @@ Public Class PDC2420ATests
         Using d As New Device(seed)
             Dim c As PDC2420A.PDC2420A = NewController(d)
             NorleNix.Common.ComCmd.RConfig = True
-            Cycle(c, Function() Not NorleNix.Common.ComCmd.RConfig)
+            Cycle(AddressOf c.Main_Cycle, Function() Not NorleNix.Common.ComCmd.RConfig)
             Assert.Equal(Enumerable.Range(500, 64).Select(Function(x) CUShort(x)).ToArray(), Values())
         End Using
     End Sub
@@ -98,10 +70,10 @@ Public Class PDC2420ATests
         Using d As New Device(Model & "2004 1400" & vbLf & "2005 1300")
             Dim c As PDC2420A.PDC2420A = NewController(d)
             NorleNix.Common.ComCmd.RConfig = True
-            Cycle(c, Function() Not NorleNix.Common.ComCmd.RConfig)
+            Cycle(AddressOf c.Main_Cycle, Function() Not NorleNix.Common.ComCmd.RConfig)
             PDC2420A.BigConfig_All.ConfigList(PDC2420A.Config_All.均充电压).IndataValue = 1420
             NorleNix.Common.ComCmd.WConfig = True
-            Cycle(c, Function() Not NorleNix.Common.ComCmd.WConfig)
+            Cycle(AddressOf c.Main_Cycle, Function() Not NorleNix.Common.ComCmd.WConfig)
             Assert.Equal(New UShort() {1420, 1300}, Registers(d, 2004, 2))
         End Using
     End Sub
@@ -111,7 +83,7 @@ Public Class PDC2420ATests
             Dim c As PDC2420A.PDC2420A = NewController(d)
             PDC2420A.JZDataBuf = {65535, 1234, 2345, 65535, 65535, 65535}
             NorleNix.Common.ComCmd.WriteJZData = PDC2420A.CompanyJZAddr
-            Cycle(c, Function() NorleNix.Common.ComCmd.WriteJZData = 0)
+            Cycle(AddressOf c.Main_Cycle, Function() NorleNix.Common.ComCmd.WriteJZData = 0)
             Assert.Equal(New UShort() {7, 1234, 2345, 9}, Registers(d, 3000, 4))
         End Using
     End Sub

@@ -7,39 +7,12 @@ Public Class PDC2420Tests
 
     ' What FrmMain_Load and the serial menu set before a controller runs.
     Private Shared Function NewController(Optional d As Device = Nothing) As PDC2420.PDC2420
-        NorleNix.Common.ProgressBar = New ToolStripProgressBar
-        NorleNix.Common.BtnCancel = New Button
+        Host.Connect(d)
         NorleNix.Common.TopLable = New Label
         NorleNix.Common.Frm_MDI = New Form With {.IsMdiContainer = True}
         NorleNix.Common.fr = New Form
-        NorleNix.Common.ComCmd = New NorleNix.Common.Cmd
         PDC2420.WorkNum = 0
-        If d IsNot Nothing Then
-            NorleNix.Common.PortName = d.Port
-            NorleNix.Common.USB_Com = False
-            NorleNix.Common.ModAddr = 1
-            NorleNix.Common.OpenCom()
-        End If
         Return New PDC2420.PDC2420("PDC2420")
-    End Function
-
-    ' Runs FrmMain's tick (Main_Cycle) until done() holds, answering each message box it shows
-    ' (under Mono a modal form, closed from a timer that ticks in its loop). Returns their captions.
-    Private Shared Function Cycle(c As PDC2420.PDC2420, done As Func(Of Boolean)) As List(Of String)
-        Dim shown As New List(Of String)
-        Using t As New System.Windows.Forms.Timer With {.Interval = 100}
-            AddHandler t.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                       If f.Modal Then shown.Add(f.Text) : f.Close()
-                                   Next
-                               End Sub
-            t.Start()
-            For n As Integer = 1 To 20
-                c.Main_Cycle()
-                If done() Then Return shown
-            Next
-        End Using
-        Throw New Xunit.Sdk.XunitException("cycle did not finish; message boxes: " & String.Join(", ", shown))
     End Function
 
     <Fact> Public Sub SaveThenLoadKeepsConfig()
@@ -72,7 +45,7 @@ Public Class PDC2420Tests
         For i As Integer = 0 To 21 : seed &= vbLf & (1000 + i) & " " & (100 + i) : Next
         Using d As New Device(seed)
             Dim c = NewController(d)
-            Cycle(c, Function() PDC2420.RealTimeData(21) = 121)
+            Cycle(AddressOf c.Main_Cycle, Function() PDC2420.RealTimeData(21) = 121, 20)
             Assert.Equal(22, PDC2420.RealTimeData.Length)
             For i As Integer = 0 To 21 : Assert.Equal(100 + i, CInt(PDC2420.RealTimeData(i))) : Next
             Assert.Equal(1041, CInt(PDC2420.BigConfig_ModelInfo.ConfigList(0).ModValue))
@@ -83,14 +56,12 @@ Public Class PDC2420Tests
         Using d As New Device("4000 1041" & vbLf & "2032 5" & vbLf & "2062 90" & vbLf & "2070 40")
             Dim c = NewController(d)
             NorleNix.Common.ComCmd.RConfig = True
-            Dim shown = Cycle(c, Function() Not NorleNix.Common.ComCmd.RConfig)
-            Assert.Single(shown)                                  ' 读取配置完成
+            Assert.Equal(1, Cycle(AddressOf c.Main_Cycle, Function() Not NorleNix.Common.ComCmd.RConfig, 20))   ' 读取配置完成
             Assert.Equal(5, CInt(Cfg(32).IndataValue)) : Assert.Equal(90, CInt(Cfg(62).IndataValue)) : Assert.Equal(40, CInt(Cfg(70).IndataValue))
 
             Cfg(59).IndataValue = 130 : Cfg(70).IndataValue = 600
             NorleNix.Common.ComCmd.WConfig = True
-            shown = Cycle(c, Function() Not NorleNix.Common.ComCmd.WConfig)
-            Assert.Single(shown)                                  ' 模块配置写入完成
+            Assert.Equal(1, Cycle(AddressOf c.Main_Cycle, Function() Not NorleNix.Common.ComCmd.WConfig, 20))   ' 模块配置写入完成
             ' The writes are broadcasts; a read through the link comes after the stand-in took them.
             Assert.True(NorleNix.Common.ReadWriteData(1, 3, 2059, 12, 0))
             Assert.Equal(130, CInt(NorleNix.Common.InData(0))) : Assert.Equal(90, CInt(NorleNix.Common.InData(3)))
