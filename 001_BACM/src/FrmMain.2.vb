@@ -318,6 +318,8 @@ Partial Public Class FrmMain
                     NorleNix.Common.fr = Frm_Elec_Adjust
                 Case "报警指示灯"
                     NorleNix.Common.fr = Frm_Light
+                Case Else
+                    Exit Sub
             End Select
             ' The page caption and the top label both take the node's display text, not its Name
             ' key.

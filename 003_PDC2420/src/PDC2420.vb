@@ -50,6 +50,8 @@ Public Class PDC2420
                 fr = New Frm_Volt
             Case "Monitor"
                 fr = New Frm_GensState
+            Case Else
+                Exit Sub
         End Select
         fr.Text = e.Node.Text
         fr.AutoScroll = True

@@ -61,6 +61,8 @@ Public Class PDC2420A
                 fr = New Frm_GensState
             Case "模块校准"
                 fr = New Frm_Calibrate_VoltCurrent
+            Case Else
+                Exit Sub
         End Select
         If fr Is Nothing Then Exit Sub
         fr.Text = e.Node.Text
