@@ -67,6 +67,13 @@ Public Class Frm_Page
         End If
     End Sub
 
+    ''' <summary>
+    ''' 再次显示时（FrmMain 打开配置后的“刷新表格”）从数据重新显示
+    ''' </summary>
+    Private Sub Frm_Page_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.VisibleChanged
+        If Me.Visible Then ReadValue()
+    End Sub
+
     Private Sub Frm_Page_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
         WriteValue()
     End Sub
