@@ -355,6 +355,11 @@ Partial Public Class FrmMain
                     .BAC06SToolStripMenuItem1.Checked = True
                     .BAC06SToolStripMenuItem2.Checked = True
                     If ifClick Then .BAC06SToolStripMenuItem.PerformClick()
+                Case "BAC150CAN"
+                    .BAC150CANToolStripMenuItem.Checked = True
+                    .BAC150CANToolStripMenuItem1.Checked = True
+                    .BAC150CANToolStripMenuItem2.Checked = True
+                    If ifClick Then .BAC150CANToolStripMenuItem.PerformClick()
                 Case "PDC2420"
                     .PDC2420ToolStripMenuItem.Checked = True
                     .PDC2420ToolStripMenuItem1.Checked = True
@@ -365,6 +370,8 @@ Partial Public Class FrmMain
                     If ifClick Then .PDC2420AToolStripMenuItem.PerformClick()
             End Select
         End With
+        ' Every model switch (New, Read, Open) passes here: the role label belongs to BACM2440 only.
+        ToolStripStatusLabel1.Visible = (ModName = "BACM2440")
     End Sub
 
     Private Sub ClearFlgMenu(ByVal TSMenu As Object)

@@ -66,7 +66,6 @@ Partial Public Class FrmMain
             Initvalue.IndataConfig_Init()
             InitConfig.CopyTo(IndataConfig, 0)
         End If
-        ToolStripStatusLabel1.Visible = (ModName = "BACM2440")
     End Sub
 
     ''' <summary>
