@@ -208,4 +208,12 @@ Public Class EditConfig_
     Private Sub numValue_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles numValue.ValueChanged
         If Not Busy Then CValue = CLng(numValue.Value * mScale)
     End Sub
+
+    ''' <summary>
+    ''' Under Mono a keystroke in the number box is not always counted as an edit, and then no
+    ''' ValueChanged follows: on leaving the box the row takes what the box shows (Return already does).
+    ''' </summary>
+    Private Sub numValue_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles numValue.Leave
+        numValue.Value = Math.Max(numValue.Minimum, Math.Min(numValue.Maximum, CDec(Val(numValue.Text))))
+    End Sub
 End Class
