@@ -47,6 +47,7 @@ Public Class BACMTests
         Assert.Equal(400, CInt(BACM.Define.IndataConfig(0)))
         Assert.Equal(7, CInt(BACM.Define.IndataConfig(92)))
         Assert.True(main.TreeView1.Nodes("模块配置").Nodes.ContainsKey("2440输出口"))
+        Assert.True(main.ToolStripStatusLabel1.Available)   ' the role label belongs to BACM2440
     End Sub
 
     <Fact> Public Sub WrongFilesAreRefused()
@@ -62,6 +63,41 @@ Public Class BACMTests
             IO.File.Delete(pdc) : IO.File.Delete(text)
         End Try
         Assert.Equal("BACM1206", NorleNix.Common.ModName)
+    End Sub
+
+    ' 文件 → 打开配置 of a text config (model name, then values) while 模块设置 is open: the page shows
+    ' the file's values at once, and Save writes them, not the page's old ones. Then a PDC config
+    ' opened with 模块配置 selected (a node the PDC tree lacks) shows the PDC tree and its first page.
+    <Fact> Public Sub OpenedConfigsAreShownOnTheOpenPage()
+        Dim file As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".hgm")
+        Dim pdc As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".hgm")
+        IO.File.WriteAllText(file, """BACM2410"",123,45" & String.Concat(Enumerable.Repeat(",0", 30)) & ",7,2")
+        IO.File.WriteAllText(pdc, "<Controller><Info><ConName>PDC2420</ConName><IFWriteContrPassword>0</IFWriteContrPassword></Info></Controller>")
+        Host.Connect()
+        Using main As New BACM.FrmMain, m As New MsgAnswer With {.FileName = file}
+            main.Show()
+            main.TreeView1.SelectedNode = main.TreeView1.Nodes("模块配置").Nodes("模块设置")
+            main.OpenToolStripMenuItem.PerformClick()
+            Dim page As Form = NorleNix.Common.fr
+            Assert.Equal("BACM2410", NorleNix.Common.ModName)
+            Assert.Equal({123L, 45L, 7L}, {Row(page, "额定输出电流").CValue, Row(page, "充电电流").CValue, Row(page, "通信地址").CValue})
+            Assert.Equal(2, Combo(page, "通信波特率").SelectedIndex)
+            Assert.True(BACM.Common.SaveFile(file))
+
+            main.TreeView1.SelectedNode = main.TreeView1.Nodes("模块配置")
+            Dim boxes As Integer = m.Count
+            m.FileName = pdc
+            main.OpenToolStripMenuItem.PerformClick()
+            IO.File.Delete(pdc)
+            Assert.Equal(boxes, m.Count)
+            Assert.Equal("Config", main.TreeView1.Nodes(0).Name)
+            Assert.IsType(Of PDC2420.Frm_Module)(NorleNix.Common.fr)
+            Assert.True(NorleNix.Common.fr.Visible)
+        End Using
+        Dim saved As New Xml.XmlDocument
+        saved.Load(file)
+        IO.File.Delete(file)
+        Assert.Equal({"123", "45", "7", "2"}, {"N0001", "N0002", "N0033", "N0034"}.Select(Function(n) saved.SelectSingleNode("//" & n).Attributes("Value").Value))
     End Sub
 
     <Fact> Public Sub ModelIsReadFromTheDevice()

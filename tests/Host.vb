@@ -36,6 +36,8 @@ End Module
 Public Class MsgAnswer
     Implements IDisposable
     Public Count As Integer
+    ''' <summary>A file dialog that opens is given this name and accepted.</summary>
+    Public FileName As String
     Private WithEvents T As New System.Windows.Forms.Timer With {.Interval = 50}
     Public Sub New()
         T.Start()
@@ -43,6 +45,7 @@ Public Class MsgAnswer
     Private Sub T_Tick(sender As Object, e As EventArgs) Handles T.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
             If f.GetType().Name.Contains("MessageBox") Then f.Close() : Count += 1
+            If f.GetType().Name = "DialogForm" Then f.ActiveControl.Text = FileName : CType(f.AcceptButton, Button).PerformClick()
         Next
     End Sub
     Public Sub Dispose() Implements IDisposable.Dispose
