@@ -100,6 +100,31 @@ Public Class BACMTests
         Assert.Equal({"123", "45", "7", "2"}, {"N0001", "N0002", "N0033", "N0034"}.Select(Function(n) saved.SelectSingleNode("//" & n).Attributes("Value").Value))
     End Sub
 
+    ' F1 with the tree focused starts the help viewer (MONO_HELP_VIEWER, here a recorder of its
+    ' arguments) on the Help_CN.chm beside the program, and the build put that file there.
+    <Fact> Public Sub F1OpensTheHelpFile()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        Dim viewer As String = Path.Combine(dir, "viewer"), asked As String = Path.Combine(dir, "asked")
+        IO.File.WriteAllText(viewer, "#!/bin/sh" & vbLf & "echo ""$@"" > " & asked & ".t && mv " & asked & ".t " & asked & vbLf)
+        Process.Start("chmod", "+x " & viewer).WaitForExit()
+        Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", viewer)
+        Using main As New BACM.FrmMain
+            main.Show()
+            main.TreeView1.Focus()
+            ' The key message as the focused tree receives it; the form's KeyPreview takes it from there.
+            Dim key As Message = Message.Create(main.TreeView1.Handle, &H100, New IntPtr(Keys.F1), IntPtr.Zero)
+            GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.TreeView1, {key})
+            For i As Integer = 1 To 50
+                If IO.File.Exists(asked) Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+        End Using
+        Assert.Equal(Path.Combine(Application.StartupPath, "Help_CN.chm"), IO.File.ReadAllText(asked).Trim())
+        Assert.True(IO.File.Exists(Path.Combine(Path.GetDirectoryName(GetType(BACM.FrmMain).Assembly.Location), "Help_CN.chm")))
+        Directory.Delete(dir, True)
+    End Sub
+
     <Fact> Public Sub ModelIsReadFromTheDevice()
         Using d As New Device("4000 1202" & vbLf & "4002 105" & vbLf & "4003 2024" & vbLf & "4004 6" & vbLf & "4005 1")
             Connect(d, "BACM1206")
