@@ -269,9 +269,8 @@ Public Class Common
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Shared Function GetTempValue(ByVal TempValue As UShort, Optional ByVal Point As Integer = 0, Optional ByVal Flag As Byte = 0) As String
-        ' With Flag = 1, Point is not passed on, so the raw unscaled integer is shown.
         If Flag = 1 Then
-            Return GetMonitorValue(TempValue) & " °C"
+            Return GetMonitorValue(TempValue, Point) & " °C"
         Else
             If (GetMonitorValue(TempValue) = "++++") Or (GetMonitorValue(TempValue) = "####") Then
                 Return GetMonitorValue(TempValue, Point) & "°C , " & GetMonitorValue(TempValue, Point) & "°F"

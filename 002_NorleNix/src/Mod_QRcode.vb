@@ -75,7 +75,7 @@ Module Mod_QRcode
         PrinterPara.fontName = My.Settings.fontName
         PrinterPara.fontSize = My.Settings.fontSize
         PrinterPara.fontBolid = My.Settings.fontBolid
-        PrinterPara.fontU = New Font(PrinterPara.fontName, PrinterPara.fontSize, FontStyle.Bold)
+        PrinterPara.fontU = New Font(PrinterPara.fontName, PrinterPara.fontSize, CType(IIf(PrinterPara.fontBolid, FontStyle.Bold, FontStyle.Regular), FontStyle))
 
 
     End Sub
