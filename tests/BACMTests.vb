@@ -164,6 +164,22 @@ Public Class BACMTests
         End Using
     End Sub
 
+    ' The Write button refuses a BACM2420 config on a BACM2420A, whose name begins with it, but asks
+    ' to write a BACM1206 config to a BACM1206-S01.
+    <Fact> Public Sub WriteButtonChecksTheDetectedModel()
+        Host.Connect()
+        Using main As New BACM.FrmMain, m As New MsgAnswer
+            main.Show()
+            main.WriteToolStripButton.Enabled = True   ' as the work timer does once the device answers
+            NorleNix.Common.ModName = "BACM2420" : NorleNix.Common.MonitorName = "BACM2420A"
+            main.WriteToolStripButton.PerformClick()
+            NorleNix.Common.ModName = "BACM1206" : NorleNix.Common.MonitorName = "BACM1206-S01"
+            main.WriteToolStripButton.PerformClick()
+            Assert.Equal({BACM.Common.Info(BACM.info_Text.提示), BACM.Common.Info(BACM.info_Text.警告)}, m.Captions)
+            Assert.False(NorleNix.Common.ComCmd.WConfig)
+        End Using
+    End Sub
+
     <Fact> Public Sub PartialWriteSendsOnlyChangedRegisters()
         Using d As New Device("2000 200" & vbLf & "2001 100")
             Connect(d, "BACM2420")

@@ -331,10 +331,10 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub WriteToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WriteToolStripMenuItem.Click, WriteToolStripButton.Click
-        ' These names also begin other model names: "PDC2420" begins "PDC2420A", and "BACM2420A"
-        ' begins "BACM2420AP". An exact match is required here so the prefix check below cannot
-        ' accept the wrong model.
-        If ModName = "PDC2420" Or ModName = "PDC2420A" Or ModName = "BACM2420AP" Or ModName = "BACM2420A" Then
+        ' These names also begin other model names: "PDC2420" begins "PDC2420A", and "BACM2420"
+        ' begins "BACM2420A" and "BACM2420AP". An exact match is required here, on either side, so
+        ' the prefix check below cannot accept the wrong model.
+        If ModName = "PDC2420" Or ModName = "PDC2420A" Or ModName = "BACM2420AP" Or ModName = "BACM2420A" Or MonitorName = "BACM2420AP" Or MonitorName = "BACM2420A" Then
             If ModName <> MonitorName Then
                 MsgBox(Info(info_Text.请选择正确的控制器型号), MsgBoxStyle.Information, Info(info_Text.提示))
                 Return
@@ -415,6 +415,7 @@ Partial Public Class FrmMain
             ConfigToolStripTextBox.Text = ""
             ConfigToolStripLabel.Visible = False
             ConfigToolStripTextBox.Visible = False
+            MsgBox(Info(info_Text.文件保存失败), CType(MsgBoxStyle.Exclamation, MsgBoxStyle), Info(info_Text.警告))
         End Try
 
     End Sub
