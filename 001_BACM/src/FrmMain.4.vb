@@ -315,7 +315,7 @@ Partial Public Class FrmMain
                     .BACM1206ToolStripMenuItem2.Checked = True
                     .BACM1206ToolStripMenuItem1.Checked = True
                     If ifClick Then .BACM1206ToolStripMenuItem.PerformClick()
-                Case "BACM1210"
+                Case "BACM1210", "BACM1210_SXX"
                     .BACM1210ToolStripMenuItem.Checked = True
                     .BACM1210ToolStripMenuItem2.Checked = True
                     .BACM1210ToolStripMenuItem1.Checked = True
