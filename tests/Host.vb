@@ -35,9 +35,13 @@ End Module
 ''' box's own message loop) closes every open message box and counts them.</summary>
 Public Class MsgAnswer
     Implements IDisposable
-    Public Count As Integer
     ''' <summary>The captions of the message boxes, in the order they opened.</summary>
     Public Captions As New List(Of String)
+    Public ReadOnly Property Count As Integer
+        Get
+            Return Captions.Count
+        End Get
+    End Property
     ''' <summary>A file dialog that opens is given this name and accepted.</summary>
     Public FileName As String
     Private WithEvents T As New System.Windows.Forms.Timer With {.Interval = 50}
@@ -46,7 +50,7 @@ Public Class MsgAnswer
     End Sub
     Private Sub T_Tick(sender As Object, e As EventArgs) Handles T.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            If f.GetType().Name.Contains("MessageBox") Then Captions.Add(f.Text) : f.Close() : Count += 1
+            If f.GetType().Name.Contains("MessageBox") Then Captions.Add(f.Text) : f.Close()
             If f.GetType().Name = "DialogForm" Then f.ActiveControl.Text = FileName : CType(f.AcceptButton, Button).PerformClick()
         Next
     End Sub
