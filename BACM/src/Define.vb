@@ -25,7 +25,7 @@ Module Define
     ''' </summary>
     Public _InitValue(0) As String
     ''' <summary>
-    ''' 监控数据（Monitor 或 Monitor1 块，按读到的顺序）
+    ''' 监控数据（Monitor 或 Monitor_BAC150CAN 块，按读到的顺序）
     ''' </summary>
     Public MonitorData(Monitor.总数 - 1) As UShort
     ''' <summary>

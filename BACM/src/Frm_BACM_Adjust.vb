@@ -1,6 +1,6 @@
 '***************************************
 '*
-'*  功能：模块校准：显示从模块读到的校准系数（CompanyJZ，BAC150CAN 为 CompanyJZ1），修改后写回
+'*  功能：模块校准：显示从模块读到的校准系数（CompanyJZ，BAC150CAN 为 CompanyJZ_BAC150CAN），修改后写回
 '*
 '***************************************
 Public Class Frm_BACM_Adjust
@@ -17,7 +17,7 @@ Public Class Frm_BACM_Adjust
     End Function
 
     Protected Overrides Sub Build()
-        AddRows(IIf(ModName = "BAC150CAN", GetType(CompanyJZ1), GetType(CompanyJZ)), 0, CompanyJZ.总数 - 1)
+        AddRows(IIf(ModName = "BAC150CAN", GetType(CompanyJZ_BAC150CAN), GetType(CompanyJZ)), 0, CompanyJZ.总数 - 1)
         For Each r As EditConfig_ In Rows.Values
             AddHandler r.CValueChange, Sub() 已改 = True
         Next
@@ -42,7 +42,7 @@ Public Class Frm_BACM_Adjust
     ''' </summary>
     Private Sub BtnWrite_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnWrite.Click
         WriteValue()
-        JZDataBuf = New Long(IIf(ModName = "BAC150CAN", CompanyJZ1.总数, CompanyJZ.总数) - 1) {}
+        JZDataBuf = New Long(IIf(ModName = "BAC150CAN", CompanyJZ_BAC150CAN.总数, CompanyJZ.总数) - 1) {}
         Array.Copy(JZSJData, JZDataBuf, JZDataBuf.Length)
         ComCmd.WriteJZData = Addr_CompanyJZ
         已改 = False

@@ -13,7 +13,7 @@ Public Class Frm_BACM_Battery
                 '电池种类在负载块
                 AddRows(GetType(Config_Load_2420A), Config_Load_2420A.电池种类, Config_Load_2420A.电池种类, 84)
             Case "BAC150CAN"
-                AddRows(GetType(Config_Parameter1), Config_Parameter1.电池种类, Config_Parameter1.钙钙电池均充电压)
+                AddRows(GetType(Config_Parameter_BAC150CAN), Config_Parameter_BAC150CAN.电池种类, Config_Parameter_BAC150CAN.钙钙电池均充电压)
             Case "BAC06S"
             Case "BACM2420", "BACM2420_SXX"
                 AddRows(GetType(Config_Parameter), Config_Parameter.电池种类, Config_Parameter.电池种类)

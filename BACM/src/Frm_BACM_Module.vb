@@ -11,7 +11,7 @@ Public Class Frm_BACM_Module
     Protected Overrides Sub Build()
         AddRows(GetType(Config_Parameter), Config_Parameter.额定输出电流, Config_Parameter.充电电流)
         AddRows(GetType(Config_Parameter), Config_Parameter.通信地址, Config_Parameter.充电器描述20)
-        If ModName = "BAC150CAN" Then AddRows(GetType(Config_Parameter1), Config_Parameter1.CAN通讯波特率, Config_Parameter1.CAN通讯波特率)
+        If ModName = "BAC150CAN" Then AddRows(GetType(Config_Parameter_BAC150CAN), Config_Parameter_BAC150CAN.CAN通讯波特率, Config_Parameter_BAC150CAN.CAN通讯波特率)
         Button1.Text = 文字("设置", "Set")
         Button1.Location = Rows(Config_Parameter.通信地址).Location + New Size(660, 3)
         Controls.Add(Button1)

@@ -1,6 +1,6 @@
 '***************************************
 '*
-'*  功能：模块监控：定时显示 MonitorData（BAC150CAN 为 Monitor1 块）
+'*  功能：模块监控：定时显示 MonitorData（BAC150CAN 为 Monitor_BAC150CAN 块）
 '*
 '***************************************
 Public Class Frm_BACM_Watch
@@ -13,7 +13,7 @@ Public Class Frm_BACM_Watch
     Private T As Type
 
     Private Sub Frm_BACM_Watch_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
-        T = IIf(ModName = "BAC150CAN", GetType(Monitor1), GetType(Monitor))
+        T = IIf(ModName = "BAC150CAN", GetType(Monitor_BAC150CAN), GetType(Monitor))
         For Each v As Integer In [Enum].GetValues(T)
             Dim n As String = [Enum].GetName(T, v)
             If 跳过(n) Or n Like "*高位" Then Continue For

@@ -44,7 +44,7 @@ Module Initvalue
                 过压缺省.CopyTo(InitConfig, 84)
                 If ModName = "BACM2420AP" Then InitConfig(84 + Config_Load_2420A.可编程输出口设置) = 3
             Case "BAC150CAN"
-                过压缺省.CopyTo(InitConfig, Config_Parameter1.电池过压报警使能)
+                过压缺省.CopyTo(InitConfig, Config_Parameter_BAC150CAN.电池过压报警使能)
         End Select
     End Sub
 End Module

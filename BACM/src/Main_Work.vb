@@ -41,7 +41,7 @@ Module Main_Work
                     WriteModaddr = 0
                 End If
 
-                Dim n As Integer = IIf(ModName = "BAC150CAN", Monitor1.总数, Monitor.总数)
+                Dim n As Integer = IIf(ModName = "BAC150CAN", Monitor_BAC150CAN.总数, Monitor.总数)
                 If ReadWriteData(ModAddr, 3, Addr_Monitor, n, 0) = False Then
                     WorkNum = 0
                     Exit Sub
@@ -49,7 +49,7 @@ Module Main_Work
                 Array.Copy(InData, MonitorData, n)
 
                 If ComCmd.ReadJZData Then
-                    n = IIf(ModName = "BAC150CAN", CompanyJZ1.总数, CompanyJZ.总数)
+                    n = IIf(ModName = "BAC150CAN", CompanyJZ_BAC150CAN.总数, CompanyJZ.总数)
                     If ReadWriteData(ModAddr, 3, Addr_CompanyJZ, n, 0) = False Then
                         WorkNum = 0
                         Exit Sub
@@ -149,7 +149,7 @@ Module Main_Work
                 参数数 = Addr_Load - Addr_Parameter
                 负载数 = Config_Load.总数
             Case "BAC150CAN"
-                参数数 = Config_Parameter1.总数
+                参数数 = Config_Parameter_BAC150CAN.总数
             Case Else
                 参数数 = Config_Parameter.总数 + Config_Load10_06.总数
         End Select

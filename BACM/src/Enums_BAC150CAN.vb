@@ -2,19 +2,19 @@
 ''' Every enum here numbers its members from 0 upward, so each value's position is its offset, and
 ''' 总数 equals the member count.
 ''' </summary>
-Friend Module Enums1
+Friend Module Enums_BAC150CAN
     '通讯地址边界====================================================================================== 
-    Public Const Addr_Monitor1 As UInt16 = 1000
+    Public Const Addr_Monitor_BAC150CAN As UInt16 = 1000
     ''' <summary>
-    ''' Bases sit 1000 apart. The largest count, Config_Parameter1.总数 = 74, leaves no block running
-    ''' into the next.
+    ''' Bases sit 1000 apart. The largest count, Config_Parameter_BAC150CAN.总数 = 74, leaves no block
+    ''' running into the next.
     ''' </summary>
-    Public Const Addr_Parameter1 As UInt32 = 2000
-    Public Const Addr_CompanyJZ1 As UInt32 = 3000
-    Public Const Addr_ChargerInfo1 As UInt32 = 4000
+    Public Const Addr_Parameter_BAC150CAN As UInt32 = 2000
+    Public Const Addr_CompanyJZ_BAC150CAN As UInt32 = 3000
+    Public Const Addr_ChargerInfo_BAC150CAN As UInt32 = 4000
 
     ' 通讯地址边界=====================================================================================
-    Public Enum Monitor1
+    Public Enum Monitor_BAC150CAN
         电池电压
         充电电流
         输出电压
@@ -67,7 +67,7 @@ Friend Module Enums1
     ''' The hex markers fall every ten members. Inserting or removing a member shifts every later
     ''' offset, for example 充电器描述1 at 34.
     ''' </summary>
-    Public Enum Config_Parameter1
+    Public Enum Config_Parameter_BAC150CAN
         额定输出电流
         充电电流
         电池选择
@@ -167,9 +167,10 @@ Friend Module Enums1
 
 
     ''' <summary>
-    ''' 保留1 keeps factors 0–2, 4 and 5 at the same numbers as the matching Monitor1 readings.
+    ''' 保留1 keeps factors 0–2, 4 and 5 at the same numbers as the matching Monitor_BAC150CAN
+    ''' readings.
     ''' </summary>
-    Public Enum CompanyJZ1
+    Public Enum CompanyJZ_BAC150CAN
         电池电压系数
         充电电流系数
         输出电压系数
@@ -182,7 +183,7 @@ Friend Module Enums1
     ''' <summary>
     ''' Reserved slots keep 软件版本 at 2 and 总数 at 14.
     ''' </summary>
-    Public Enum Config_ChargerInfo1
+    Public Enum Config_ChargerInfo_BAC150CAN
 
         充电器型号
         保留1
