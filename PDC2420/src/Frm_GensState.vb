@@ -41,29 +41,29 @@ Public Class Frm_GensState
             Else
                 ' The raw values &H7FFF and &H7FFE are shown as "++++" and "####" instead of being
                 ' scaled.
-                If (RealTimeData(14) = &H7FFF) Then
+                If (RealTimeData(Monitor.输出电压) = &H7FFF) Then
                     LblV_11.Text = "++++" & " V"
-                ElseIf (RealTimeData(14) = &H7FFE) Then
+                ElseIf (RealTimeData(Monitor.输出电压) = &H7FFE) Then
                     LblV_11.Text = "####" & " V"
                 Else
                     ' Raw value is in hundredths, e.g. 2415 shows "24.15 V".
-                    LblV_11.Text = Format(RealTimeData(14) / 100, "###0.00") & " V"
+                    LblV_11.Text = Format(RealTimeData(Monitor.输出电压) / 100, "###0.00") & " V"
                 End If
 
-                If (RealTimeData(15) = &H7FFF) Then
+                If (RealTimeData(Monitor.输出电流) = &H7FFF) Then
                     LblV_12.Text = "++++" & " A"
-                ElseIf (RealTimeData(15) = &H7FFE) Then
+                ElseIf (RealTimeData(Monitor.输出电流) = &H7FFE) Then
                     LblV_12.Text = "####" & " A"
                 Else
-                    LblV_12.Text = Format(RealTimeData(15) / 100, "###0.00") & " A"
+                    LblV_12.Text = Format(RealTimeData(Monitor.输出电流) / 100, "###0.00") & " A"
                 End If
 
-                temp = Cint16(RealTimeData(17))
+                temp = Cint16(RealTimeData(Monitor.温度))
                 ' Markers are compared on the raw word, but the range check uses the converted
                 ' value. Readings above 400 or below -100 show "- - -".
-                If (RealTimeData(17) = &H7FFF) Then
+                If (RealTimeData(Monitor.温度) = &H7FFF) Then
                     LblV_13.Text = "++++" & " ℃"
-                ElseIf (RealTimeData(17) = &H7FFE) Then
+                ElseIf (RealTimeData(Monitor.温度) = &H7FFE) Then
                     LblV_13.Text = "####" & " ℃"
                 ElseIf temp > 400 Or temp < -100 Then
                     LblV_13.Text = "- - -"
@@ -71,9 +71,9 @@ Public Class Frm_GensState
                     LblV_13.Text = Format(temp, "###0") & " ℃"
                 End If
 
-                ' High word 19 and low word 18 form one count. The markers only match when both
+                ' The high and low words form one count. The markers only match when both
                 ' words hold the same marker.
-                timeLong = RealTimeData(19) * 65536.0 + RealTimeData(18)
+                timeLong = RealTimeData(Monitor.累计运行时间_高) * 65536.0 + RealTimeData(Monitor.累计运行时间_低)
                 If timeLong = &H7FFF7FFF Then
                     LblV_14.Text = "++++"
                 ElseIf timeLong = &H7FFE7FFE Then
@@ -85,7 +85,7 @@ Public Class Frm_GensState
                                      & Format(timeLong Mod 60, "00") & " (HH:mm)"
                 End If
 
-                timeLong = RealTimeData(21) * 65536.0 + RealTimeData(20)
+                timeLong = RealTimeData(Monitor.累计输出电能_高) * 65536.0 + RealTimeData(Monitor.累计输出电能_低)
                 If timeLong = &H7FFF7FFF Then
                     LblV_15.Text = "++++"
                 ElseIf timeLong = &H7FFE7FFE Then
@@ -100,11 +100,11 @@ Public Class Frm_GensState
                 ' "Normal" shows only when the whole word is zero. Bits 1, 2, 4 and 8 (&O10 is
                 ' octal) map to the four faults. Any other set bit hides "Normal" and shows no
                 ' fault.
-                Label1.Visible = (RealTimeData(16) = 0)
-                Label2.Visible = CBool(RealTimeData(16) And &O1)
-                Label3.Visible = CBool(RealTimeData(16) And &O2)
-                Label4.Visible = CBool(RealTimeData(16) And &O4)
-                Label5.Visible = CBool(RealTimeData(16) And &O10)
+                Label1.Visible = (RealTimeData(Monitor.故障状态) = 0)
+                Label2.Visible = CBool(RealTimeData(Monitor.故障状态) And &O1)
+                Label3.Visible = CBool(RealTimeData(Monitor.故障状态) And &O2)
+                Label4.Visible = CBool(RealTimeData(Monitor.故障状态) And &O4)
+                Label5.Visible = CBool(RealTimeData(Monitor.故障状态) And &O10)
 
                 Label8.Text = Common.MonitorVersion
                 Label9.Text = Common.MonitorSofVersionDate

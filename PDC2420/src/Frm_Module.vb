@@ -33,10 +33,10 @@ Public Class Frm_Module
 
     Private Sub ReadValue()
         Try
-            EditConfig_1.CValue = BigConfig_All.ConfigList(32).IndataValue
-            ' Entry 33 holds an index into the baud list, not a rate, so a stored value outside
+            EditConfig_1.CValue = BigConfig_All.ConfigList(Config_All.通讯地址).IndataValue
+            ' 通讯波特率 holds an index into the baud list, not a rate, so a stored value outside
             ' the list raises an error and shows the message.
-            ComboBox5.SelectedIndex = BigConfig_All.ConfigList(33).IndataValue
+            ComboBox5.SelectedIndex = BigConfig_All.ConfigList(Config_All.通讯波特率).IndataValue
         Catch ex As Exception
             MsgBox(ex.Message & vbCr & "Error:" & Me.Name & ".ReadValue" & "", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Nothing)
         End Try
@@ -44,9 +44,9 @@ Public Class Frm_Module
 
     Private Sub WriteValue()
         Try
-            BigConfig_All.ConfigList(32).IndataValue = EditConfig_1.CValue
+            BigConfig_All.ConfigList(Config_All.通讯地址).IndataValue = EditConfig_1.CValue
             ' SelectedIndex is -1 when nothing is selected, and that value is stored as it is.
-            BigConfig_All.ConfigList(33).IndataValue = ComboBox5.SelectedIndex
+            BigConfig_All.ConfigList(Config_All.通讯波特率).IndataValue = ComboBox5.SelectedIndex
         Catch ex As Exception
             MsgBox(ex.Message & vbCr & "Error:" & Me.Name & ".WriteValue" & "", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, Nothing)
         End Try

@@ -36,47 +36,47 @@ Public Class Frm_Volt
     End Sub
 
     ''' <summary>
-    ''' Each check box maps to a config flag, where 1 means on and anything else means off. Entries
-    ''' 58-60, 61-63, 64-66 and 67-69 hold the flag, threshold and delay for each group. Any
+    ''' Each check box maps to a config flag, where 1 means on and anything else means off. Each
+    ''' protection group holds its flag (使能), threshold (值) and delay (延时) in turn. Any
     ''' exception is shown in a message box and not rethrown, so the fields read before it keep
     ''' their new values.
     ''' </summary>
     Private Sub ReadValue()
         Try
-            Me.CheckBox1.Checked = IIf(BigConfig_All.ConfigList(58).IndataValue = 1, True, False)
-            Me.CheckBox2.Checked = IIf(BigConfig_All.ConfigList(61).IndataValue = 1, True, False)
-            Me.CheckBox3.Checked = IIf(BigConfig_All.ConfigList(64).IndataValue = 1, True, False)
-            Me.CheckBox4.Checked = IIf(BigConfig_All.ConfigList(67).IndataValue = 1, True, False)
+            Me.CheckBox1.Checked = IIf(BigConfig_All.ConfigList(Config_All.过压保护使能).IndataValue = 1, True, False)
+            Me.CheckBox2.Checked = IIf(BigConfig_All.ConfigList(Config_All.欠压保护使能).IndataValue = 1, True, False)
+            Me.CheckBox3.Checked = IIf(BigConfig_All.ConfigList(Config_All.过流保护使能).IndataValue = 1, True, False)
+            Me.CheckBox4.Checked = IIf(BigConfig_All.ConfigList(Config_All.过温保护使能).IndataValue = 1, True, False)
 
             ' The voltage is fixed at 24.00 V and never read from or written to the config.
             Me.EditConfig_1.CValue = 2400
 
             ' Stored values below 10 (0.10 A) are raised to the control's minimum.
-            Me.EditConfig_2.CValue = IIf(BigConfig_All.ConfigList(57).IndataValue < 10, 10, BigConfig_All.ConfigList(57).IndataValue)
+            Me.EditConfig_2.CValue = IIf(BigConfig_All.ConfigList(Config_All.额定输出电流).IndataValue < 10, 10, BigConfig_All.ConfigList(Config_All.额定输出电流).IndataValue)
 
-            Me.EditConfig_3.CValue = BigConfig_All.ConfigList(59).IndataValue
-            Me.EditConfig_4.CValue = BigConfig_All.ConfigList(60).IndataValue
+            Me.EditConfig_3.CValue = BigConfig_All.ConfigList(Config_All.过压保护值).IndataValue
+            Me.EditConfig_4.CValue = BigConfig_All.ConfigList(Config_All.过压保护延时).IndataValue
 
             ' Clamped to the control's 10-120% range. The other thresholds and delays load
             ' unclamped.
-            If BigConfig_All.ConfigList(62).IndataValue > 120 Then
+            If BigConfig_All.ConfigList(Config_All.欠压保护值).IndataValue > 120 Then
                 Me.EditConfig_5.CValue = 120
-            ElseIf BigConfig_All.ConfigList(62).IndataValue < 10 Then
+            ElseIf BigConfig_All.ConfigList(Config_All.欠压保护值).IndataValue < 10 Then
                 Me.EditConfig_5.CValue = 10
             Else
-                Me.EditConfig_5.CValue = BigConfig_All.ConfigList(62).IndataValue
+                Me.EditConfig_5.CValue = BigConfig_All.ConfigList(Config_All.欠压保护值).IndataValue
             End If
 
 
-            Me.EditConfig_6.CValue = BigConfig_All.ConfigList(63).IndataValue
+            Me.EditConfig_6.CValue = BigConfig_All.ConfigList(Config_All.欠压保护延时).IndataValue
 
-            Me.EditConfig_7.CValue = BigConfig_All.ConfigList(65).IndataValue
-            Me.EditConfig_8.CValue = BigConfig_All.ConfigList(66).IndataValue
+            Me.EditConfig_7.CValue = BigConfig_All.ConfigList(Config_All.过流保护值).IndataValue
+            Me.EditConfig_8.CValue = BigConfig_All.ConfigList(Config_All.过流保护延时).IndataValue
 
-            Me.EditConfig_9.CValue = BigConfig_All.ConfigList(68).IndataValue
-            Me.EditConfig_10.CValue = BigConfig_All.ConfigList(69).IndataValue
+            Me.EditConfig_9.CValue = BigConfig_All.ConfigList(Config_All.过温保护值).IndataValue
+            Me.EditConfig_10.CValue = BigConfig_All.ConfigList(Config_All.过温保护延时).IndataValue
 
-            Me.EditConfig_11.CValue = BigConfig_All.ConfigList(70).IndataValue
+            Me.EditConfig_11.CValue = BigConfig_All.ConfigList(Config_All.保护重启延时).IndataValue
 
 
         Catch Err As Exception
@@ -88,27 +88,27 @@ Public Class Frm_Volt
     ''' This has no error handling, so an exception here reaches the caller, including FormClosed.
     ''' </summary>
     Private Sub WriteValue()
-        BigConfig_All.ConfigList(58).IndataValue = IIf(CheckBox1.Checked, 1, 0)
-        BigConfig_All.ConfigList(61).IndataValue = IIf(CheckBox2.Checked, 1, 0)
-        BigConfig_All.ConfigList(64).IndataValue = IIf(CheckBox3.Checked, 1, 0)
-        BigConfig_All.ConfigList(67).IndataValue = IIf(CheckBox4.Checked, 1, 0)
+        BigConfig_All.ConfigList(Config_All.过压保护使能).IndataValue = IIf(CheckBox1.Checked, 1, 0)
+        BigConfig_All.ConfigList(Config_All.欠压保护使能).IndataValue = IIf(CheckBox2.Checked, 1, 0)
+        BigConfig_All.ConfigList(Config_All.过流保护使能).IndataValue = IIf(CheckBox3.Checked, 1, 0)
+        BigConfig_All.ConfigList(Config_All.过温保护使能).IndataValue = IIf(CheckBox4.Checked, 1, 0)
 
-        BigConfig_All.ConfigList(57).IndataValue = Me.EditConfig_2.CValue
-
-
-        BigConfig_All.ConfigList(59).IndataValue = Me.EditConfig_3.CValue
-        BigConfig_All.ConfigList(60).IndataValue = Me.EditConfig_4.CValue
-        BigConfig_All.ConfigList(62).IndataValue = Me.EditConfig_5.CValue
-        BigConfig_All.ConfigList(63).IndataValue = Me.EditConfig_6.CValue
+        BigConfig_All.ConfigList(Config_All.额定输出电流).IndataValue = Me.EditConfig_2.CValue
 
 
-        BigConfig_All.ConfigList(65).IndataValue = Me.EditConfig_7.CValue
-        BigConfig_All.ConfigList(66).IndataValue = Me.EditConfig_8.CValue
+        BigConfig_All.ConfigList(Config_All.过压保护值).IndataValue = Me.EditConfig_3.CValue
+        BigConfig_All.ConfigList(Config_All.过压保护延时).IndataValue = Me.EditConfig_4.CValue
+        BigConfig_All.ConfigList(Config_All.欠压保护值).IndataValue = Me.EditConfig_5.CValue
+        BigConfig_All.ConfigList(Config_All.欠压保护延时).IndataValue = Me.EditConfig_6.CValue
 
-        BigConfig_All.ConfigList(68).IndataValue = Me.EditConfig_9.CValue
-        BigConfig_All.ConfigList(69).IndataValue = Me.EditConfig_10.CValue
 
-        BigConfig_All.ConfigList(70).IndataValue = Me.EditConfig_11.CValue
+        BigConfig_All.ConfigList(Config_All.过流保护值).IndataValue = Me.EditConfig_7.CValue
+        BigConfig_All.ConfigList(Config_All.过流保护延时).IndataValue = Me.EditConfig_8.CValue
+
+        BigConfig_All.ConfigList(Config_All.过温保护值).IndataValue = Me.EditConfig_9.CValue
+        BigConfig_All.ConfigList(Config_All.过温保护延时).IndataValue = Me.EditConfig_10.CValue
+
+        BigConfig_All.ConfigList(Config_All.保护重启延时).IndataValue = Me.EditConfig_11.CValue
 
     End Sub
 

@@ -41,13 +41,13 @@ Module Define_PDC2420A
     Public ContrPassword As UShort
 
     ''' <summary>
-    ''' Bounds 0..16 give 17 words, one per Monitor entry (Monitor.总数 = 17).
+    ''' One word per Monitor entry.
     ''' </summary>
-    Public RealTimeData(16) As UShort
+    Public RealTimeData(Monitor.总数 - 1) As UShort
     ''' <summary>
-    ''' Bounds 0..5 give 6 words, one per CompanyJZ entry (CompanyJZ.总数 = 6).
+    ''' One word per CompanyJZ entry.
     ''' </summary>
-    Public JZSJData(5) As UShort
+    Public JZSJData(CompanyJZ.总数 - 1) As UShort
     Public ReadValueFlag As Boolean = False
     Public JZFFFFEnable As Boolean = False
     Public SoftPassword As UInt16 = 0

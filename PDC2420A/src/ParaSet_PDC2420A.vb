@@ -1,15 +1,15 @@
 Module InitValue_PDC2420A
 
     ''' <summary>
-    ''' Bounds 0..63 give 64 slots, one per Config_All member in enum order, so slot n holds the
-    ''' default for the member whose value is n.
+    ''' One slot per Config_All member in enum order, so slot n holds the default for the member
+    ''' whose value is n.
     ''' </summary>
-    Public InitValue_Config_All(63) As UShort
+    Public InitValue_Config_All(Config_All.总数 - 1) As UShort
     ''' <summary>
-    ''' Bounds 0..9 give 10 slots for Config_ModelInfo. Nothing below assigns them, so they keep the
-    ''' UShort default of 0.
+    ''' One slot per Config_ModelInfo member. Nothing below assigns them, so they keep the UShort
+    ''' default of 0.
     ''' </summary>
-    Public InitValue_Config_ModelInfo(9) As UShort
+    Public InitValue_Config_ModelInfo(Config_ModelInfo.总数 - 1) As UShort
 
     ''' <summary>
     ''' Each call rewrites every Config_All default and replaces both BigConfig objects.

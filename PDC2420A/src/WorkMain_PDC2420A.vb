@@ -55,7 +55,7 @@ Module WorkMain_PDC2420A
                 '***********************命令符扫描**************************
                 If (WriteModaddr > 0) Then
                     TestConnect = True
-                    If (ReadWriteData(0, 6, Addr_Config_All + 32, WriteModaddr, 0)) Then
+                    If (ReadWriteData(0, 6, Addr_Config_All + Config_All.通讯地址, WriteModaddr, 0)) Then
                         NorleNix.Common.WorkNum = 0
                         WriteModaddr = 0
                         TestConnect = False
