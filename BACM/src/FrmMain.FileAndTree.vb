@@ -83,9 +83,7 @@ Partial Public Class FrmMain
                     Me.Text = NorleNix.Common.ModName & " V" & Application.ProductVersion
                     Label2.Text = NorleNix.Common.ModName
 
-                    Dim intFiles(0) As Integer
-                    intFiles(0) = FileNum
-                    FileClose(intFiles)
+                    FileClose(FileNum)
                     ' Every plain text load resets the battery type to 12V, so a type chosen
                     ' earlier does not carry over.
                     BatType = _BatType._12V '默认是12V的电池
@@ -156,9 +154,7 @@ Partial Public Class FrmMain
                         Me.Text = NorleNix.Common.ModName & " V" & Application.ProductVersion
                         Label2.Text = NorleNix.Common.ModName
 
-                        Dim intFiles(0) As Integer
-                        intFiles(0) = FileNum
-                        FileClose(intFiles)
+                        FileClose(FileNum)
                         BatType = _BatType._12V '默认是12V的电池
                         ReadWriteFlag = True '读取写入进度条开关
                         '刷新表格
@@ -170,9 +166,7 @@ Partial Public Class FrmMain
         Catch ex As Exception
             ' Closes the plain text file so that a rejected model name or a read error does not
             ' leave it open.
-            Dim intFiles(0) As Integer
-            intFiles(0) = FileNum
-            FileClose(intFiles)
+            FileClose(FileNum)
 
             MsgBox(Common.Info(Parameter.info_Text.打开文件时出错), vbExclamation + vbOKOnly, Common.Info(Parameter.info_Text.提示))
         End Try

@@ -77,10 +77,6 @@ Partial Public Class FrmMain
         ' entries. SelectedIndex 0 then needs Partial_C or Partial_E to be non-empty.
         ToolStripComboBox1.Items.Clear()
         tempModName = ModName
-        Dim IfAdjust As Boolean = False
-        If TreeView1.Nodes.Contains(AdjustNode) Then
-            IfAdjust = True
-        End If
         If Language = _Language.简体中文 Then
             FileMenu.Text = "文件(&F)"
             NewToolStripMenuItem.Text = "新建配置(&N)"

@@ -1,6 +1,5 @@
 Imports System.ComponentModel
 Imports System.Threading
-Imports BACM.Frmlogin
 Imports System.Drawing.Printing
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class FrmMain
@@ -37,7 +36,7 @@ Partial Public Class FrmMain
         ' The click counter is set before the controls are built, so any handler raised during
         ' InitializeComponent already sees zero. Under Visual Basic's default overflow checking,
         ' incrementing it past 65535 raises an OverflowException.
-        Me.clickcount = CType(0US, UInt16)
+        Me.clickcount = 0US
         ' InitializeComponent creates every control and timer declared above. Until it runs those
         ' WithEvents fields are Nothing, so nothing in the constructor may touch a control before
         ' this call.

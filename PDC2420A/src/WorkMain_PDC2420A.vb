@@ -1,4 +1,3 @@
-Imports NorleNix.Com
 Imports NorleNix.Common
 Imports NorleNix
 
