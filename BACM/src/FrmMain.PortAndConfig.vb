@@ -192,7 +192,7 @@ Partial Public Class FrmMain
                 ' FirstConnect is set whichever button is pressed, so the read prompt appears only
                 ' once. The timer is still off while the box is open, so no tick runs under it.
                 If FirstConnect = False Then
-                    If MsgBox(Info(info_Text.通信已连接是否读取配置), CType(MsgBoxStyle.OkCancel + MsgBoxStyle.Information, MsgBoxStyle)) = MsgBoxResult.Ok Then
+                    If MsgBox(Info(info_Text.通信已连接是否读取配置), MsgBoxStyle.OkCancel + MsgBoxStyle.Information) = MsgBoxResult.Ok Then
                         ReadToolStripButton_Click(Nothing, Nothing)
                     End If
                     FirstConnect = True
@@ -344,7 +344,7 @@ Partial Public Class FrmMain
         ' For other models a detected name that starts with the loaded one is accepted, e.g.
         ' ModName "BACM1206" with MonitorName "BACM1206-S01".
         If MonitorName.StartsWith(ModName) Then
-            If MsgBox(Info(info_Text.确认将配置写入模块_非专业人员请勿操作), CType(MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question, MsgBoxStyle), Info(info_Text.警告)) = MsgBoxResult.Ok Then
+            If MsgBox(Info(info_Text.确认将配置写入模块_非专业人员请勿操作), MsgBoxStyle.OkCancel + MsgBoxStyle.Critical + MsgBoxStyle.Question, Info(info_Text.警告)) = MsgBoxResult.Ok Then
                 ComCmd.WConfig = True
                 If WorkNum <> 3 Then WorkNum = 3
             End If
@@ -375,12 +375,12 @@ Partial Public Class FrmMain
         Dim Fdid As Integer
 
 
-        Dim OpenFileDialog1 As New SaveFileDialog()
-        OpenFileDialog1.FileName = ""
-        OpenFileDialog1.Filter = "Config Files (*.hgm)|*.hgm"
+        Dim SaveFileDialog1 As New SaveFileDialog()
+        SaveFileDialog1.FileName = ""
+        SaveFileDialog1.Filter = "Config Files (*.hgm)|*.hgm"
         Try
-            If OpenFileDialog1.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
-                Filename = OpenFileDialog1.FileName
+            If SaveFileDialog1.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
+                Filename = SaveFileDialog1.FileName
                 ' The path is shown in the toolbar before saving. It is cleared again on failure
                 ' so a later Save does not reuse it.
                 ConfigToolStripTextBox.Text = Filename
@@ -391,21 +391,21 @@ Partial Public Class FrmMain
                          "BACM1210", "BACM1210_SXX", "BACM2410", "BACM2410_SXX", "BACM2440", "BACM2420", "BACM2420A", "BACM2420AP", "BACM2420_SXX", _
                          "BAC06S", "BAC150CAN"
                         If SaveFile(ConfigToolStripTextBox.Text) Then
-                            MsgBox(Info(info_Text.文件保存成功), CType(MsgBoxStyle.Information, MsgBoxStyle), Info(info_Text.保存))
+                            MsgBox(Info(info_Text.文件保存成功), MsgBoxStyle.Information, Info(info_Text.保存))
                         Else
                             ConfigToolStripTextBox.Text = ""
                             ConfigToolStripLabel.Visible = False
                             ConfigToolStripTextBox.Visible = False
-                            MsgBox(Info(info_Text.文件保存失败), CType(MsgBoxStyle.Exclamation, MsgBoxStyle), Info(info_Text.警告))
+                            MsgBox(Info(info_Text.文件保存失败), MsgBoxStyle.Exclamation, Info(info_Text.警告))
                         End If
                     Case Else
                         If Define.CurrentContr.SaveFile(ConfigToolStripTextBox.Text) Then
-                            MsgBox(Info(info_Text.文件保存成功), CType(MsgBoxStyle.Information, MsgBoxStyle), Info(info_Text.保存))
+                            MsgBox(Info(info_Text.文件保存成功), MsgBoxStyle.Information, Info(info_Text.保存))
                         Else
                             ConfigToolStripTextBox.Text = ""
                             ConfigToolStripLabel.Visible = False
                             ConfigToolStripTextBox.Visible = False
-                            MsgBox(Info(info_Text.文件保存失败), CType(MsgBoxStyle.Exclamation, MsgBoxStyle), Info(info_Text.警告))
+                            MsgBox(Info(info_Text.文件保存失败), MsgBoxStyle.Exclamation, Info(info_Text.警告))
                         End If
                 End Select
 
@@ -415,7 +415,7 @@ Partial Public Class FrmMain
             ConfigToolStripTextBox.Text = ""
             ConfigToolStripLabel.Visible = False
             ConfigToolStripTextBox.Visible = False
-            MsgBox(Info(info_Text.文件保存失败), CType(MsgBoxStyle.Exclamation, MsgBoxStyle), Info(info_Text.警告))
+            MsgBox(Info(info_Text.文件保存失败), MsgBoxStyle.Exclamation, Info(info_Text.警告))
         End Try
 
     End Sub
