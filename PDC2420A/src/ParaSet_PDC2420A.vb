@@ -16,76 +16,74 @@ Module InitValue_PDC2420A
     ''' </summary>
     Public Sub SetInitvalue()
 
-        InitValue_Config_All(0) = 200 ' Config.额定输出电流.Default
-        InitValue_Config_All(1) = 100   ' Config.充电电流.Default
-        InitValue_Config_All(2) = 1 'Config.电池选择.Default
-        InitValue_Config_All(3) = 3 'Config.充电段数.Default
-        InitValue_Config_All(4) = 1410 'Config.均充电压.Default
-        InitValue_Config_All(5) = 1350 'Config.浮充电压.Default
-        InitValue_Config_All(6) = 1 'Config.均充时间使能.Default
-        InitValue_Config_All(7) = 10 'Config.均充时间.Default
-        InitValue_Config_All(8) = 1 'Config.均充完成时电流使能.Default
-        InitValue_Config_All(9) = 50 'Config.均充完成时电流.Default
-        InitValue_Config_All(10) = 1280 'Config.自动BOOST电压.Default
-        InitValue_Config_All(11) = 20 'Config.自动BOOST电压延时.Default
-        InitValue_Config_All(12) = 1 'Config.低压涓流充电使能.Default
-        InitValue_Config_All(13) = 1100 'Config.低压涓流充电电压.Default
-        InitValue_Config_All(14) = 50 'Config.低压涓流充电电流.Default
-        InitValue_Config_All(15) = 800 'Config.欠压保护电压.Default
-        InitValue_Config_All(16) = 0 'Config.保留16.Default
-        InitValue_Config_All(17) = 0   'Config.电池欠压报警使能.Default
+        InitValue_Config_All(Config_All.额定输出电流) = 200
+        InitValue_Config_All(Config_All.充电电流) = 100
+        InitValue_Config_All(Config_All.电池选择) = 1
+        InitValue_Config_All(Config_All.充电段数) = 3
+        InitValue_Config_All(Config_All.均充电压) = 1410
+        InitValue_Config_All(Config_All.浮充电压) = 1350
+        InitValue_Config_All(Config_All.均充时间使能) = 1
+        InitValue_Config_All(Config_All.均充时间) = 10
+        InitValue_Config_All(Config_All.均充完成时电流使能) = 1
+        InitValue_Config_All(Config_All.均充完成时电流) = 50
+        InitValue_Config_All(Config_All.自动BOOST电压) = 1280
+        InitValue_Config_All(Config_All.自动BOOST电压延时) = 20
+        InitValue_Config_All(Config_All.低压涓流充电使能) = 1
+        InitValue_Config_All(Config_All.低压涓流充电电压) = 1100
+        InitValue_Config_All(Config_All.低压涓流充电电流) = 50
+        InitValue_Config_All(Config_All.欠压保护电压) = 800
+        InitValue_Config_All(Config_All.保留16) = 0
+        InitValue_Config_All(Config_All.电池欠压报警使能) = 0
         ' The under-voltage return threshold of 1200 sits 50 above the alarm threshold of 1150.
-        InitValue_Config_All(18) = 1150 'Config.电池欠压报警阈值.Default
-        InitValue_Config_All(19) = 120 'Config.电池欠压报警延时.Default
-        InitValue_Config_All(20) = 1200 'Config.电池欠压报警返回阈值.Default
-        InitValue_Config_All(21) = 10 'Config.电池欠压报警返回延时.Default
-        ' Slots 22 to 31 are the 保留22 to 保留31 members of Config_All, yet they still receive
-        ' non-zero defaults.
-        InitValue_Config_All(22) = 1
-        InitValue_Config_All(23) = 1
-        InitValue_Config_All(24) = 18
-        InitValue_Config_All(25) = 1
-        InitValue_Config_All(26) = 55
-        InitValue_Config_All(27) = 5
-        InitValue_Config_All(28) = 50
-        InitValue_Config_All(29) = 10
-        InitValue_Config_All(30) = 3
-        InitValue_Config_All(31) = 20
-        InitValue_Config_All(32) = 10   'Config.仪器通讯地址.Default
-        InitValue_Config_All(33) = 0   'Config.仪器通讯波特率.Default
-        InitValue_Config_All(34) = 0
-        InitValue_Config_All(35) = 0
-        InitValue_Config_All(36) = 0
-        InitValue_Config_All(37) = 0
-        InitValue_Config_All(38) = 0
-        InitValue_Config_All(39) = 0
-        InitValue_Config_All(40) = 0
-        InitValue_Config_All(41) = 0
-        InitValue_Config_All(42) = 0
-        InitValue_Config_All(43) = 0
-        InitValue_Config_All(44) = 0
-        InitValue_Config_All(45) = 0
-        InitValue_Config_All(46) = 0
-        InitValue_Config_All(47) = 0
-        InitValue_Config_All(48) = 0
-        InitValue_Config_All(49) = 0
-        InitValue_Config_All(50) = 0
-        InitValue_Config_All(51) = 0
-        InitValue_Config_All(52) = 0
-        InitValue_Config_All(53) = 0
-        InitValue_Config_All(54) = 0
-        ' Slots 54 to 58 form the over-voltage alarm group. Here the return threshold of 1380 sits
-        ' 120 below the alarm threshold of 1500, the reverse of the under-voltage pair.
-        InitValue_Config_All(55) = 1500
-        InitValue_Config_All(56) = 120
-        InitValue_Config_All(57) = 1380
-        InitValue_Config_All(58) = 10
-        InitValue_Config_All(59) = 0
-        InitValue_Config_All(60) = 1   'Config.保留60.Default
-        InitValue_Config_All(61) = 0   'Config.保留61.Default
-        ' Slot 62 is 电池种类 and slot 63 is 保护重启延时.
-        InitValue_Config_All(62) = 0
-        InitValue_Config_All(63) = 50
+        InitValue_Config_All(Config_All.电池欠压报警阈值) = 1150
+        InitValue_Config_All(Config_All.电池欠压报警延时) = 120
+        InitValue_Config_All(Config_All.电池欠压报警返回阈值) = 1200
+        InitValue_Config_All(Config_All.电池欠压报警返回延时) = 10
+        ' The reserved slots 保留22 to 保留31 still receive non-zero defaults.
+        InitValue_Config_All(Config_All.保留22) = 1
+        InitValue_Config_All(Config_All.保留23) = 1
+        InitValue_Config_All(Config_All.保留24) = 18
+        InitValue_Config_All(Config_All.保留25) = 1
+        InitValue_Config_All(Config_All.保留26) = 55
+        InitValue_Config_All(Config_All.保留27) = 5
+        InitValue_Config_All(Config_All.保留28) = 50
+        InitValue_Config_All(Config_All.保留29) = 10
+        InitValue_Config_All(Config_All.保留30) = 3
+        InitValue_Config_All(Config_All.保留31) = 20
+        InitValue_Config_All(Config_All.通讯地址) = 10
+        InitValue_Config_All(Config_All.通讯波特率) = 0
+        InitValue_Config_All(Config_All.充电器描述1) = 0
+        InitValue_Config_All(Config_All.充电器描述2) = 0
+        InitValue_Config_All(Config_All.充电器描述3) = 0
+        InitValue_Config_All(Config_All.充电器描述4) = 0
+        InitValue_Config_All(Config_All.充电器描述5) = 0
+        InitValue_Config_All(Config_All.充电器描述6) = 0
+        InitValue_Config_All(Config_All.充电器描述7) = 0
+        InitValue_Config_All(Config_All.充电器描述8) = 0
+        InitValue_Config_All(Config_All.充电器描述9) = 0
+        InitValue_Config_All(Config_All.充电器描述10) = 0
+        InitValue_Config_All(Config_All.充电器描述11) = 0
+        InitValue_Config_All(Config_All.充电器描述12) = 0
+        InitValue_Config_All(Config_All.充电器描述13) = 0
+        InitValue_Config_All(Config_All.充电器描述14) = 0
+        InitValue_Config_All(Config_All.充电器描述15) = 0
+        InitValue_Config_All(Config_All.充电器描述16) = 0
+        InitValue_Config_All(Config_All.充电器描述17) = 0
+        InitValue_Config_All(Config_All.充电器描述18) = 0
+        InitValue_Config_All(Config_All.充电器描述19) = 0
+        InitValue_Config_All(Config_All.充电器描述20) = 0
+        InitValue_Config_All(Config_All.电池过压报警使能) = 0
+        ' In the over-voltage alarm group the return threshold of 1380 sits 120 below the alarm
+        ' threshold of 1500, the reverse of the under-voltage pair.
+        InitValue_Config_All(Config_All.电池过压报警阈值) = 1500
+        InitValue_Config_All(Config_All.电池过压报警延时) = 120
+        InitValue_Config_All(Config_All.电池过压报警返回阈值) = 1380
+        InitValue_Config_All(Config_All.电池过压报警返回延时) = 10
+        InitValue_Config_All(Config_All.保留59) = 0
+        InitValue_Config_All(Config_All.保留60) = 1
+        InitValue_Config_All(Config_All.保留61) = 0
+        InitValue_Config_All(Config_All.电池种类) = 0
+        InitValue_Config_All(Config_All.保护重启延时) = 50
 
         ' The default arrays must be filled before these constructors run, because each
         ' constructor receives its array along with the base address and entry count.
